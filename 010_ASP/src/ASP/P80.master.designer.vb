@@ -25,7 +25,6 @@ Namespace ASP
             MyBase.New()
             Me.AppRelativeVirtualPath = "~/P80.master"
             If Not __initialized Then
-                __stringResource = Me.ReadStringResource()
                 __initialized = True
             End If
             ContentPlaceHolders.Add("head")
@@ -280,7 +279,7 @@ Namespace ASP
             Dim notificationsButton As Button
             Dim bodyPlaceHolder As ContentPlaceHolder
             Dim parser As IParserAccessor = formControl
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 261, True))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & vbTab & vbTab & "    <div class=""header"">P80" & vbCrLf & vbTab & vbTab & vbTab & "    <span class=""subtitle"">"))
             titlePlaceHolder = __BuildControltitle()
             parser.AddParsedSubObject(titlePlaceHolder)
             parser.AddParsedSubObject(New LiteralControl("</span>" & vbCrLf & vbTab & vbTab & vbTab & "    "))
@@ -328,7 +327,6 @@ Namespace ASP
         <DebuggerNonUserCode()> _
         Protected Overrides Sub FrameworkInitialize()
             MyBase.FrameworkInitialize()
-            Me.SetStringResourcePointer(__stringResource, 0)
             __BuildControlTree(Me)
         End Sub
     End Class
