@@ -567,6 +567,11 @@ Public Class _Default
         Response.Redirect("Https://" & serverName & "/remote/default.aspx")
     End Sub
 
+    Protected Sub imgServerHealth_Click(sender As Object, e As System.Web.UI.ImageClickEventArgs)
+        'Open the server's notifications behind the health image
+        Response.Redirect("~/Notifications.aspx")
+    End Sub
+
     Protected Sub lnkConfig_Click(sender As Object, e As EventArgs) Handles lnkConfig.Click
         'Open browser to Configuration Page
         Response.Redirect("~/Config.aspx")
@@ -619,7 +624,7 @@ Public Class _Default
             Case "WOL"
                 sinfo.Machine = sMachineIP
                 sinfo.Reserved = 9
-                sinfo.ShutdownMethod = AutoExitShutdownMethod.Reserved
+                sinfo.ShutdownMethod = AutoExitShutdownMethod.WakeOnLan
             Case Else
 
         End Select

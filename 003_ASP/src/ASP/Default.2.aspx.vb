@@ -55,11 +55,11 @@ Namespace ASP
             ' Empty text leaves the nested image as the only thing the link renders.
             __ctrl.Text = ""
             ' The error image is the link's content, so clicking the image posts back and raises
-            ' b.
+            ' HideServiceError.
             Dim image As Image = Me.__BuildControlimgServiceError()
             Dim parser As IParserAccessor = __ctrl
             parser.AddParsedSubObject(image)
-            AddHandler __ctrl.Click, AddressOf Me.b
+            AddHandler __ctrl.Click, AddressOf Me.HideServiceError
             Return __ctrl
         End Function
 
@@ -83,11 +83,11 @@ Namespace ASP
             __ctrl.ApplyStyleSheetSkin(Me)
             __ctrl.ID = "Linkbutton1"
             __ctrl.Text = ""
-            ' The error label is the link's content, so clicking the label text raises c.
+            ' The error label is the link's content, so clicking the label text raises HideServiceError.
             Dim label As Label = Me.__BuildControllblServiceError()
             Dim parser As IParserAccessor = __ctrl
             parser.AddParsedSubObject(label)
-            AddHandler __ctrl.Click, AddressOf Me.c
+            AddHandler __ctrl.Click, AddressOf Me.HideServiceError
             Return __ctrl
         End Function
 

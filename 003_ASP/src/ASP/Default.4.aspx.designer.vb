@@ -13,16 +13,6 @@ Namespace ASP
 Partial Public Class default_aspx
     Inherits Global._Default
 
-    '''<summary>
-    '''lvComputers control.
-    '''</summary>
-    Protected WithEvents lvComputers As Global.System.Web.UI.WebControls.ListView
-
-    '''<summary>
-    '''Localize32 control.
-    '''</summary>
-    Protected WithEvents Localize32 As Global.System.Web.UI.WebControls.Localize
-
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control76() As Label
         Dim result As Label

@@ -487,14 +487,14 @@ Namespace ASP
         End Function
 
         <DebuggerNonUserCode>
-        Private Function __BuildControlTelraRenText() As HtmlAnchor
+        Private Function __BuildControlASoftText() As HtmlAnchor
             Dim result As HtmlAnchor
             Dim ctrl As HtmlAnchor = New HtmlAnchor()
-            TelraRenText = ctrl
+            ASoftText = ctrl
             ctrl.TemplateControl = Me
             ctrl.Target = "_blank"
             ctrl.HRef = "http://www.vendor.example"
-            ctrl.ID = "TelraRenText"
+            ctrl.ID = "ASoftText"
             CType(ctrl, IAttributeAccessor).SetAttribute("class", "TelrarenLink")
             Dim parser As IParserAccessor = ctrl
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                Computer Services Powerd By <img src=""images/autoexit/Telraren_logo_tableheader.png"" alt=""TelraRen""  />" & vbCrLf & "            "))
