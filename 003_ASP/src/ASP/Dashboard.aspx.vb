@@ -385,7 +385,6 @@ Namespace ASP
             ctrl.TemplateControl = Me
             ctrl.ApplyStyleSheetSkin(Me)
             ctrl.ID = "lnkAutoExitSend"
-            ctrl.Text = ""
             ' Inside a ListView the click bubbles up as the ListView's ItemCommand event.
             ' CommandArgument "AEAction" tells this link apart from the message link, which sends
             ' "AEMessage".
@@ -445,7 +444,6 @@ Namespace ASP
             ctrl.TemplateControl = Me
             ctrl.ApplyStyleSheetSkin(Me)
             ctrl.ID = "lnkAEMessage"
-            ctrl.Text = ""
             ctrl.CommandName = "ItemCommand"
             ctrl.CommandArgument = "AEMessage"
             ctrl.CssClass = "P80PageLinks"

@@ -32,7 +32,6 @@ Partial Public Class default_aspx
         ctrl.TemplateControl = Me
         ctrl.ApplyStyleSheetSkin(Me)
         ctrl.ID = "lnkWOL"
-        ctrl.Text = ""
         ctrl.CommandName = "ItemCommand"
         ctrl.CommandArgument = "WOL"
         ctrl.CssClass = "P80PageLinks"

@@ -556,7 +556,6 @@ Partial Public Class default_aspx
         ctrl.TemplateControl = Me
         ctrl.ApplyStyleSheetSkin(Me)
         ctrl.ID = "linkselect"
-        ctrl.Text = ""
         ctrl.CommandName = "ItemCommand"
         Dim errorField As HiddenField = __BuildControl__control10()
         Dim serviceButton As Button
