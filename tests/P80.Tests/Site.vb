@@ -128,9 +128,9 @@ Public Class Browser
         Return Send(lastUrl, String.Join("&", fields.Select(Function(f) Uri.EscapeDataString(f.Key) & "=" & Uri.EscapeDataString(f.Value))))
     End Function
 
-    ''' <summary>The name of the control whose id ends with the given id, as the form posts it.</summary>
+    ''' <summary>The name of the control whose id ends with the given id, as the form posts it (or a link posts back).</summary>
     Public Function Name(ByVal id As String) As String
-        Dim m As Match = Regex.Match(Page, "name=""([^""]*\$" & Regex.Escape(id) & ")""")
+        Dim m As Match = Regex.Match(Page, "(?:name=""|__doPostBack\(&#39;)([^""&]*\$" & Regex.Escape(id) & ")(?:""|&#39;)")
         Return WebUtility.HtmlDecode(m.Groups(1).Value)
     End Function
 
