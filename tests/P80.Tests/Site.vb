@@ -130,7 +130,7 @@ Public Class Browser
 
     ''' <summary>The name of the control whose id ends with the given id, as the form posts it (or a link posts back).</summary>
     Public Function Name(ByVal id As String) As String
-        Dim m As Match = Regex.Match(Page, "(?:name=""|__doPostBack\(&#39;)([^""&]*\$" & Regex.Escape(id) & ")(?:""|&#39;)")
+        Dim m As Match = Regex.Match(Page, "(?:name=""|__doPostBack\(&#39;|WebForm_DoPostback\(&quot;)([^""&]*\$" & Regex.Escape(id) & ")(?:""|&#39;|&quot;)")
         Return WebUtility.HtmlDecode(m.Groups(1).Value)
     End Function
 
