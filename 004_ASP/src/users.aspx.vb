@@ -4,6 +4,7 @@ Imports Microsoft.HomeServer.Controls
 
 Public Class Users
     Inherits System.Web.UI.Page
+    Implements System.Web.SessionState.IRequiresSessionState
    
     Protected Sub Page_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         ListUsers()

@@ -11,7 +11,9 @@ Partial Class Services
     Dim Tools As New cTools
     Private Shared lService As Label
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        ListWatchedServices("Read")
+        ' Mono binds a ListView only once a request: on a postback the watched list comes back
+        ' from view state, and a change binds it anew.
+        If Not IsPostBack Then ListWatchedServices("Read")
         ListServices()
     End Sub
     Private Sub ListWatchedServices(ByVal RW As String, Optional ByVal strData As String = "")

@@ -82,6 +82,6 @@ Public Class AccessTests
         Dim b As New Browser(site)
         b.Get("Config.aspx")
         Assert.Equal(302, b.Status)
-        Assert.Equal("Https://localhost/remote/default.aspx", b.Location)
+        Assert.Equal("Https://127.0.0.1/remote/default.aspx", b.Location)
     End Sub
 End Class

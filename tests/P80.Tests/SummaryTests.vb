@@ -105,7 +105,7 @@ Public Class SummaryTests
         b.Post(b.Name("btnShutdown"), "Shut Down")
         Assert.Equal("Shutdown", HostValue("/HomeServer/Power/@Requested"))
         b.Post("__EVENTTARGET", b.Name("lnkWHSConsole"))
-        Assert.Equal("Https://localhost/remote/default.aspx", b.Location)
+        Assert.Equal("Https://127.0.0.1/remote/default.aspx", b.Location)
         b.Get("Default.aspx")
         b.Post("__EVENTTARGET", b.Name("lnkConfig"))
         Assert.Equal("/Config.aspx", b.Location)

@@ -322,7 +322,6 @@ Public Class users_aspx
         ctrl.TemplateControl = Me
         ctrl.ApplyStyleSheetSkin(Me)
         ctrl.ID = "lnkEnableUser"
-        ctrl.Text = ""
         ' Clicking raises lvUsers' ItemCommand with this CommandName. The handler can then read
         ' hdnLogonName and hdnEnabled from that item.
         ctrl.CommandName = "ItemCommand"

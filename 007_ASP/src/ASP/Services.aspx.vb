@@ -159,7 +159,6 @@ Public Class services_aspx
         ' Text is set before the label is added because assigning Text on a LinkButton that
         ' already has child controls clears them. The label holding the service name ends up as
         ' the link's only visible content.
-        ctrl.Text = ""
         ' "ItemCommand" is not one of the ListView's reserved command names such as Delete or
         ' Edit. A click therefore raises only the ListView ItemCommand event, and no built-in
         ' delete or edit step runs.
@@ -556,7 +555,6 @@ Public Class services_aspx
         ctrl.TemplateControl = Me
         ctrl.ApplyStyleSheetSkin(Me)
         ctrl.ID = "linkselect"
-        ctrl.Text = ""
         ' As with the delete link, "ItemCommand" is not a reserved DataList command such as Select
         ' or Delete. A click raises only ItemCommand and leaves SelectedIndex unchanged.
         ctrl.CommandName = "ItemCommand"
