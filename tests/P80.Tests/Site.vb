@@ -26,6 +26,7 @@ Public Class Site
     Protected Sub New(ByVal webConfig As Func(Of String, String))
         Directory.CreateDirectory(Root)
         Run("cp", "-r", Path.Combine(Repo, "P80"), Root)
+        Run("rm", "-rf", Path.Combine(SiteFolder, "App_Data"), Path.Combine(SiteFolder, "Error"))
         File.WriteAllText(Path.Combine(SiteFolder, "web.config"), webConfig(File.ReadAllText(Path.Combine(SiteFolder, "web.config"))))
         Run("cp", Path.Combine(Repo, "stubs", "hostdata.xml"), HostData)
         Dim l As New Sockets.TcpListener(IPAddress.Loopback, 0)
@@ -125,8 +126,28 @@ Public Class Browser
         For i As Integer = 0 To changes.Length - 1 Step 2
             If changes(i + 1) Is Nothing Then fields.Remove(changes(i)) Else fields(changes(i)) = changes(i + 1)
         Next
-        Return Send(lastUrl, String.Join("&", fields.Select(Function(f) Uri.EscapeDataString(f.Key) & "=" & Uri.EscapeDataString(f.Value))))
+        If Files.Count = 0 Then Return Send(lastUrl, Text.Encoding.UTF8.GetBytes(String.Join("&", fields.Select(Function(f) Uri.EscapeDataString(f.Key) & "=" & Uri.EscapeDataString(f.Value)))), "application/x-www-form-urlencoded")
+        Dim boundary As String = "----p80" & Guid.NewGuid().ToString("N")
+        Dim body As New MemoryStream()
+        Dim put = Sub(s As String)
+                      Dim bytes As Byte() = Text.Encoding.UTF8.GetBytes(s)
+                      body.Write(bytes, 0, bytes.Length)
+                  End Sub
+        For Each f In fields
+            put("--" & boundary & vbCrLf & "Content-Disposition: form-data; name=""" & f.Key & """" & vbCrLf & vbCrLf & f.Value & vbCrLf)
+        Next
+        For Each f In Files
+            put("--" & boundary & vbCrLf & "Content-Disposition: form-data; name=""" & f.Item1 & """; filename=""" & f.Item2 & """" & vbCrLf & "Content-Type: application/octet-stream" & vbCrLf & vbCrLf)
+            body.Write(f.Item3, 0, f.Item3.Length)
+            put(vbCrLf)
+        Next
+        put("--" & boundary & "--" & vbCrLf)
+        Files.Clear()
+        Return Send(lastUrl, body.ToArray(), "multipart/form-data; boundary=" & boundary)
     End Function
+
+    ''' <summary>Files that the next Post uploads: field name, file name, content.</summary>
+    Public ReadOnly Files As New List(Of Tuple(Of String, String, Byte()))
 
     ''' <summary>The name of the control whose id ends with the given id, as the form posts it (or a link posts back).</summary>
     Public Function Name(ByVal id As String) As String
@@ -139,16 +160,16 @@ Public Class Browser
         Return If(m.Success, WebUtility.HtmlDecode(m.Groups(1).Value), Nothing)
     End Function
 
-    Private Function Send(ByVal url As String, ByVal body As String) As String
+    Private Function Send(ByVal url As String, ByVal body As Byte(), Optional ByVal contentType As String = Nothing) As String
         Dim req As HttpWebRequest = CType(WebRequest.Create(url), HttpWebRequest)
         req.CookieContainer = cookies
         req.AllowAutoRedirect = False
         req.Timeout = 60000
         If body IsNot Nothing Then
             req.Method = "POST"
-            req.ContentType = "application/x-www-form-urlencoded"
-            Using w As New StreamWriter(req.GetRequestStream())
-                w.Write(body)
+            req.ContentType = contentType
+            Using w As Stream = req.GetRequestStream()
+                w.Write(body, 0, body.Length)
             End Using
         End If
         Dim resp As HttpWebResponse
