@@ -70,19 +70,11 @@ Namespace Microsoft.HomeServer.Controls.QSM
 
         ''' <summary>The storage pool: the sum of the storage disks' capacities.</summary>
         Public Shared Function GetStorageSize() As Long
-            Dim total As Long = 0
-            For Each d As Disk In GetDisks()
-                If d.QsmDisk Then total += d.Capacity
-            Next
-            Return total
+            Return GetDisks().Where(Function(d) d.QsmDisk).Sum(Function(d) d.Capacity)
         End Function
 
         Public Shared Function GetStorageUsedSpace() As Long
-            Dim total As Long = 0
-            For Each d As Disk In GetDisks()
-                If d.QsmDisk Then total += d.UsedSpace
-            Next
-            Return total
+            Return GetDisks().Where(Function(d) d.QsmDisk).Sum(Function(d) d.UsedSpace)
         End Function
 
         Public Shared Function GetStorageFreeSpace() As Long
