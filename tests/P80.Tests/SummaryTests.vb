@@ -39,6 +39,9 @@ Public Class SummaryTests
         Assert.Contains("Backup missed", b.Page)
         Assert.Contains("Disk failing", b.Page)
         Assert.DoesNotContain("Old disk error", b.Page)
+        Dim image As New Browser(site)
+        image.Get("images/Red-Critical.gif")
+        Assert.Equal(200, image.Status)
         b.Post(b.Name("imgServerHealth") & ".x", "3", b.Name("imgServerHealth") & ".y", "3")
         Assert.Equal("/Notifications.aspx", b.Location)
     End Sub
