@@ -85,9 +85,7 @@ Public Class PagesTests
         Assert.Equal(302, b.Status)
         b.Get("Users.aspx")
         Assert.Matches("bob[\s\S]*Enabled:[\s\S]*No", b.Page)
-        Dim doc As New XmlDocument()
-        doc.Load(site.HostData)
-        Assert.Equal("0", doc.SelectSingleNode("/HomeServer/Users/User[@LogOnName='bob']/@Enabled").Value)
+        Assert.Equal("0", site.HostValue("/HomeServer/Users/User[@LogOnName='bob']/@Enabled"))
     End Sub
 
     <Fact>

@@ -64,6 +64,14 @@ Public Class Site
         End Get
     End Property
 
+    ''' <summary>A value of the host data, by XPath, as the stand-ins left it.</summary>
+    Public Function HostValue(ByVal xpath As String) As String
+        Dim doc As New Xml.XmlDocument()
+        doc.Load(HostData)
+        Dim n As Xml.XmlNode = doc.SelectSingleNode(xpath)
+        Return If(n Is Nothing, Nothing, n.Value)
+    End Function
+
     Public Function Url(ByVal page As String) As String
         Return "http://127.0.0.1:" & Port & "/" & page
     End Function

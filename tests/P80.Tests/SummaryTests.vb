@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Xml
 Imports Xunit
 
 ''' <summary>The Summary page (Default.aspx) on the sample host data.</summary>
@@ -14,13 +13,6 @@ Public Class SummaryTests
         site.Configure()
         b = New Browser(site)
     End Sub
-
-    Private Function HostValue(ByVal xpath As String) As String
-        Dim doc As New XmlDocument()
-        doc.Load(site.HostData)
-        Dim n As XmlNode = doc.SelectSingleNode(xpath)
-        Return If(n Is Nothing, Nothing, n.Value)
-    End Function
 
     <Fact>
     Public Sub FirstRunGoesToSettings()
@@ -76,7 +68,7 @@ Public Class SummaryTests
         b.Get("Default.aspx")
         Assert.Contains("src="".\images\Services\Service-Running.jpg""", b.Page)
         b.Post(b.Name("lvServices$ctl01$lblService"), "Stop")
-        Assert.Equal("Stopped", HostValue("/HomeServer/Services/Service[@Name='W3SVC']/@Status"))
+        Assert.Equal("Stopped", site.HostValue("/HomeServer/Services/Service[@Name='W3SVC']/@Status"))
         Assert.Contains("value=""Start"" id=""ctl00_cphBody_lvServices_ctl01_lblService_0""", b.Page)
         b.Post(b.Name("lvServices$ctl02$lblService"), "Start")
         Assert.Contains("Cannot start service Fax", b.Page)
@@ -104,9 +96,9 @@ Public Class SummaryTests
         Assert.DoesNotContain("btnRestart", b.Page)
         b.Post("__EVENTTARGET", b.Name("lnkWHSShutdown"))
         b.Post(b.Name("btnRestart"), "Restart")
-        Assert.Equal("Reboot", HostValue("/HomeServer/Power/@Requested"))
+        Assert.Equal("Reboot", site.HostValue("/HomeServer/Power/@Requested"))
         b.Post(b.Name("btnShutdown"), "Shut Down")
-        Assert.Equal("Shutdown", HostValue("/HomeServer/Power/@Requested"))
+        Assert.Equal("Shutdown", site.HostValue("/HomeServer/Power/@Requested"))
         b.Post("__EVENTTARGET", b.Name("lnkWHSConsole"))
         Assert.Equal("Https://127.0.0.1/remote/default.aspx", b.Location)
         b.Get("Default.aspx")
