@@ -52,6 +52,8 @@ Public Class SummaryActionTests
         b = New Browser(site)
         b.Get("Default.aspx")
         Assert.DoesNotContain("id=""ctl00_cphBody_ASoftText""", b.Page)
+        Assert.Contains("<div class=""hidden"">", b.Page)
+        Assert.Contains(".hidden { display: none; }", New Browser(site).Get("css/thin.css"))
     End Sub
 
     <Fact>

@@ -76,6 +76,8 @@ Public Class SummaryTests
         b.Post("__EVENTTARGET", "ctl00$cphBody$Linkbutton1")
         Assert.DoesNotContain("Cannot start service Fax", b.Page)
         Assert.DoesNotContain("id=""ctl00_cphBody_imgServiceError""", b.Page)
+        b.Post(b.Name("lvServices$ctl02$lblService"), "Start")
+        Assert.Contains("Cannot start service Fax", b.Page)
     End Sub
 
     <Fact>
@@ -108,6 +110,13 @@ Public Class SummaryTests
 
     <Fact>
     Public Sub ErrorLogShowsAReportedFailureAndIsPurgedAfterYes()
+        Dim settings As New Browser(site)
+        settings.Get("Config.aspx")
+        settings.Post(settings.Name("txtRate"), "soon", settings.Name("btnConfigSave"), "Save")
+        Assert.Equal("/ErrorPage.aspx?aspxerrorpath=/Config.aspx", settings.Location)
+        settings.Get(settings.Location.Substring(1))
+        Assert.Contains("An error has occurred", settings.Page)
+        Assert.Contains("Input string was not in a correct format", settings.Page)
         File.WriteAllText(Path.Combine(site.SiteFolder, "App_Data", "Config.txt"), "Configured=0")
         b.Get("Default.aspx")
         site.Configure()

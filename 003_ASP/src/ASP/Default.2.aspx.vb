@@ -52,8 +52,6 @@ Namespace ASP
             __ctrl.TemplateControl = Me
             __ctrl.ApplyStyleSheetSkin(Me)
             __ctrl.ID = "linkselect"
-            ' Empty text leaves the nested image as the only thing the link renders.
-            __ctrl.Text = ""
             ' The error image is the link's content, so clicking the image posts back and raises
             ' HideServiceError.
             Dim image As Image = Me.__BuildControlimgServiceError()
@@ -82,7 +80,6 @@ Namespace ASP
             __ctrl.TemplateControl = Me
             __ctrl.ApplyStyleSheetSkin(Me)
             __ctrl.ID = "Linkbutton1"
-            __ctrl.Text = ""
             ' The error label is the link's content, so clicking the label text raises HideServiceError.
             Dim label As Label = Me.__BuildControllblServiceError()
             Dim parser As IParserAccessor = __ctrl
