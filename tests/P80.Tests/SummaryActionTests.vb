@@ -116,21 +116,23 @@ Public Class SummaryActionTests
     End Sub
 
     <Fact>
-    Public Sub CloudberryPlansListShowAndHideDetails()
+    Public Sub CloudberryRefreshReadsTheSamplePlansAndShowsTheirDetails()
         site.Configure()
         Dim config As String = Path.Combine(site.SiteFolder, "App_Data", "Config.txt")
         File.WriteAllText(config, File.ReadAllText(config).Replace("Cloudberry=Disabled", "Cloudberry=Enabled"))
-        File.WriteAllText(Path.Combine(site.SiteFolder, "App_Data", "Cloudberry.txt"), "Photos,a.jpg,Idle,Idle,Success,100,Success,00:10:00,12/14/2026 01:00:00,1048576,3,0,1,0,42,0,39|Music,m.mp3,Running,Running,Warning,50,Warning,01:00:00,12/14/2026 02:00:00,2097152,0,2,0,5,100,0,50|LastRefreshTime=12/15/2026 08:00:00")
+        Dim plans As String = Path.Combine(site.SiteFolder, "App_Data", "Cloudberry.txt")
+        File.WriteAllText(plans, "Photos,a.jpg,Idle,Idle,Success,100,Success,00:10:00,1/1/2020 01:00:00,1,0,0,0,0,1,0,1|Documents,b.doc,Idle,Idle,Success,100,Success,00:10:00,1/1/2020 01:00:00,1,0,0,0,0,1,0,1|LastRefreshTime=1/1/2020 00:00:00")
         b.Get("Default.aspx")
-        Assert.Contains("lblTotalFileSize"">3.00 MB<", b.Page)
-        Assert.Contains("lblTotalFileCount"">142<", b.Page)
-        Assert.Contains("Last Data Refresh from Amazon:12/15/2026 08:00:00", b.Page)
-        b.Post("__EVENTTARGET", b.Name("lvCloudberry$ctl02$lnkShowCBDetails"))
-        Assert.Contains("lblCBName"">Music<", b.Page)
-        Assert.Contains("lblCBFailedFileCount"">2<", b.Page)
+        Assert.Contains("lblTotalFileCount"">2<", b.Page)
+        b.Post(b.Name("btnCBData"), "Refresh Info")
+        Assert.Contains("Photos,\\localhost\Photos\beach.jpg,Idle,", File.ReadAllText(plans))
+        Assert.DoesNotContain("2020", File.ReadAllText(plans))
+        Assert.Contains("lblTotalFileSize"">8.00 MB<", b.Page)
+        Assert.Contains("lblTotalFileCount"">150<", b.Page)
+        b.Post("__EVENTTARGET", b.Name("lvCloudberry$" & If(File.ReadAllText(plans).StartsWith("Documents"), "ctl01", "ctl02") & "$lnkShowCBDetails"))
+        Assert.Contains("lblCBName"">Documents<", b.Page)
+        Assert.Contains("lblCBFailedFileCount"">3<", b.Page)
         b.Post(b.Name("btnCBHideDetails"), "Hide")
         Assert.DoesNotContain("lblCBName", b.Page)
-        b.Post(b.Name("btnCBData"), "Refresh Info")
-        Assert.Contains("lnkShowCBDetails", b.Page)
     End Sub
 End Class
