@@ -58,12 +58,12 @@ Public Class FrameTests
     End Sub
 End Class
 
-''' <summary>A site whose web.config lets in only the local P80 group.</summary>
+''' <summary>A site whose web.config refuses anonymous users and names users "P80".</summary>
 Public Class P80GroupSite
     Inherits Site
 
     Public Sub New()
-        MyBase.New(Function(config) config.Replace("<allow users=""*"" />", "<allow users=""P80"" />"))
+        MyBase.New(Function(config) config.Replace("<allow users=""*"" />", "<deny users=""?"" /><allow users=""P80"" />"))
     End Sub
 End Class
 
@@ -78,8 +78,15 @@ Public Class AccessTests
     End Sub
 
     <Fact>
-    Public Sub UserOutsideTheP80GroupIsSentToRemoteAccess()
+    Public Sub SignedInUserOutsideTheP80GroupIsSentToRemoteAccess()
         Dim b As New Browser(site)
+        b.Get("Config.aspx")
+        Assert.Equal(401, b.Status)
+        Assert.Equal("Basic realm=""P80""", b.Challenge)
+        b.User = "alice"
+        b.Get("Config.aspx")
+        Assert.Equal(200, b.Status)
+        b.User = "bob"
         b.Get("Config.aspx")
         Assert.Equal(302, b.Status)
         Assert.Equal("Https://127.0.0.1/remote/default.aspx", b.Location)

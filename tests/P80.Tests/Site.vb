@@ -108,6 +108,8 @@ Public Class Browser
     Public Page As String = ""
     Public Status As Integer
     Public Location As String
+    ''' <summary>The user name that the browser signs in with (Basic, any password), and the sign-in that a response asks for.</summary>
+    Public User, Challenge As String
     Private lastUrl As String
 
     Public Sub New(ByVal site As Site)
@@ -173,6 +175,7 @@ Public Class Browser
         req.CookieContainer = cookies
         req.AllowAutoRedirect = False
         req.Timeout = 60000
+        If User IsNot Nothing Then req.Headers("Authorization") = "Basic " & Convert.ToBase64String(Text.Encoding.UTF8.GetBytes(User & ":x"))
         If body IsNot Nothing Then
             req.Method = "POST"
             req.ContentType = contentType
@@ -188,6 +191,7 @@ Public Class Browser
         End Try
         Status = CInt(resp.StatusCode)
         Location = resp.Headers("Location")
+        Challenge = resp.Headers("WWW-Authenticate")
         Using r As New StreamReader(resp.GetResponseStream())
             Page = r.ReadToEnd()
         End Using
