@@ -108,7 +108,7 @@ Public Class SummaryActionTests
             Assert.Equal(File.ReadAllText(Path.Combine(site.SiteFolder, "css", "thin.css")), File.ReadAllText("/localhost/" & share & "/thin.css"))
             b.Post(b.Name("btnCloseTorrentMessage"), "Close")
             Assert.DoesNotContain("was uploaded", b.Page)
-            b.Post(b.Name("txtTorrent"), site.Url("missing.torrent"), b.Name("btnLoadTorrent"), "Load")
+            b.Post(b.Name("txtTorrent"), "http://127.0.0.1:1/missing.torrent", b.Name("btnLoadTorrent"), "Load")
             Assert.Contains("There was an issue with the torrent file", b.Page)
         Finally
             Directory.Delete("/localhost/" & share, True)
