@@ -41,9 +41,10 @@ Namespace System.DirectoryServices
 
         ''' <summary>The host data element of this entry (Nothing for a new or unknown one).</summary>
         Friend Function Node(ByVal doc As XmlDocument) As XmlElement
-            If Path.StartsWith("IIS://localhost/", StringComparison.OrdinalIgnoreCase) Then
+            Const iis As String = "IIS://localhost/"
+            If Path.StartsWith(iis, StringComparison.OrdinalIgnoreCase) Then
                 For Each n As XmlElement In doc.SelectNodes("/HomeServer/IIS/Entry")
-                    If String.Equals(n.GetAttribute("Path"), Path.Substring(16), StringComparison.OrdinalIgnoreCase) Then Return n
+                    If String.Equals(n.GetAttribute("Path"), Path.Substring(iis.Length), StringComparison.OrdinalIgnoreCase) Then Return n
                 Next
                 Return Nothing
             End If
@@ -70,7 +71,8 @@ Namespace System.DirectoryServices
 
         ''' <summary>Put sets a property; a group's "members", "Add" and "Remove" read and change its members.</summary>
         Public Function Invoke(ByVal methodName As String, ParamArray args() As Object) As Object
-            Select Case methodName.ToLowerInvariant()
+            Dim method As String = methodName.ToLowerInvariant()
+            Select Case method
                 Case "put"
                     SetValue(CStr(args(0)), args(1))
                     Return Nothing
@@ -88,7 +90,7 @@ Namespace System.DirectoryServices
                     For Each m As XmlNode In group.SelectNodes("Member")
                         If String.Equals(m.InnerText, user, StringComparison.OrdinalIgnoreCase) Then member = m
                     Next
-                    If methodName.ToLowerInvariant() = "add" Then
+                    If method = "add" Then
                         If member IsNot Nothing Then Throw New Runtime.InteropServices.COMException("The specified account name is already a member of the group.")
                         group.AppendChild(doc.CreateElement("Member")).InnerText = user
                     Else
