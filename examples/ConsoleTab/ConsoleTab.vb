@@ -12,7 +12,7 @@ Module ConsoleTab
     Sub Main()
         Dim tab As IConsoleTab
         Try
-            tab = New HomeServerConsoleTab.P80.HomeServerTabExtender(400, 320, New ConsoleServices())
+            tab = New HomeServerConsoleTab.P80.HomeServerTabExtender(480, 500, New ConsoleServices())
         Catch ex As Exception
             Console.Error.WriteLine("The console could not create the tab: " & ex.ToString())
             Environment.Exit(1)

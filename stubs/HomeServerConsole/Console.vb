@@ -75,13 +75,13 @@ Namespace Microsoft.HomeServer.Controls
         Public Property Topic As String
     End Class
 
-    ''' <summary>A link that opens its address in the local browser.</summary>
+    ''' <summary>A link that opens its address in the local browser, through the desktop's opener (xdg-open).</summary>
     Public Class LocalBrowserLink
         Inherits LinkLabel
 
         Protected Overrides Sub OnLinkClicked(ByVal e As LinkLabelLinkClickedEventArgs)
             MyBase.OnLinkClicked(e)
-            Process.Start(CStr(e.Link.LinkData))
+            Process.Start("xdg-open", CStr(e.Link.LinkData))
         End Sub
     End Class
 
