@@ -239,8 +239,9 @@ Public Class _Default
         lblP80Version.Text = ConfigurationManager.AppSettings("Version")
         'This part is trying to retrieve the memory available on the home server
         Try
-            Dim CPUPerf As New PerformanceCounter("Memory", "Available MBytes")
-            lblMemory.Text = CPUPerf.NextValue() & " MB"
+            Using CPUPerf As New PerformanceCounter("Memory", "Available MBytes")
+                lblMemory.Text = CPUPerf.NextValue() & " MB"
+            End Using
         Catch ex As Exception
             lblMemory.Text = "N/A"
             ErrHandler.WriteError("Line " & ex.Message & "stack trace:" & ex.StackTrace & "is not valid and will be skipped.")
@@ -489,6 +490,7 @@ Public Class _Default
                     Else
                         ObjWhsService = New WHSServices(serviceFields(0), serviceFields(1), serviceFields(2), "Running")
                     End If
+                    sc.Close()
                     'this part will add the services to the array
                     objWhsServices(i) = ObjWhsService
                 Next i
@@ -748,7 +750,7 @@ Public Class _Default
 
             Dim testKey As RegistryKey = Registry.LocalMachine.OpenSubKey(key, False)
             If testKey IsNot Nothing Then
-                Dim sdkReg As RegistryKey = Registry.LocalMachine.CreateSubKey(key)
+                Dim sdkReg As RegistryKey = testKey
 
                 Dim str As String = sdkReg.GetValue(name, DirectCast("", String)).[ToString]()
                 sdkReg.Close()

@@ -54,6 +54,10 @@ Namespace System.ServiceProcess
             End Get
         End Property
 
+        ''' <summary>Nothing to release: the stand-in holds no handle to the service.</summary>
+        Public Sub Close()
+        End Sub
+
         Public Sub Start()
             Change(ServiceControllerStatus.Stopped, ServiceControllerStatus.Running, "start")
         End Sub

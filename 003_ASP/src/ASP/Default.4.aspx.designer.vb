@@ -511,6 +511,7 @@ Partial Public Class default_aspx
         Dim result As Localize
         Dim ctrl As Localize = New Localize()
         ctrl.ID = "Localize38"
+        ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("ManagedDiskLocation.Text"), CultureInfo.CurrentCulture)
         result = ctrl
         Return result
     End Function
