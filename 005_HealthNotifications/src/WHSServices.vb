@@ -640,8 +640,9 @@ Public Class cTools
             ' A missing file is not an error. The method then returns empty text.
             If System.IO.File.Exists(sPath) Then
                 sr = New System.IO.StreamReader(sPath)
-                strLine = sr.ReadToEnd()
-                sr.Close()
+                Using sr
+                    strLine = sr.ReadToEnd()
+                End Using
                 strDb = strLine
             End If
 
@@ -674,8 +675,9 @@ Public Class cTools
             sw = New System.IO.StreamWriter(sPath)
             ' Creating the StreamWriter replaces any existing file, so the whole settings text
             ' must be passed on each call; nothing is appended.
-            sw.Write(sSettings)
-            sw.Close()
+            Using sw
+                sw.Write(sSettings)
+            End Using
             WriteSuccess = True
         Catch ex As Exception
             ErrHandler.WriteError("Error writing to " + sType + " file in Tool Class. Error: " + ex.Message)
@@ -804,8 +806,9 @@ Public Class cTools
             ' value containing a comma or "=" cannot be told apart from the separators.
             sSettings = "Configured=" & System.Web.HttpContext.Current.Session("Configured") & ",GUI=" & System.Web.HttpContext.Current.Session("Gui") & ",AutoExit=" & System.Web.HttpContext.Current.Session("AutoExit") & ",Refresh=" & System.Web.HttpContext.Current.Session("Refresh") & ",Rate=" & System.Web.HttpContext.Current.Session("Rate") & ",SharedSize=" & System.Web.HttpContext.Current.Session("SharedSize") & ",Language=" & System.Web.HttpContext.Current.Session("Language") & ",Cloudberry=" & System.Web.HttpContext.Current.Session("Cloudberry") & ",Torrent=" & System.Web.HttpContext.Current.Session("Torrent") & ",TLocation=" & System.Web.HttpContext.Current.Session("TLocation")
             sw = New System.IO.StreamWriter(sPath)
-            sw.Write(sSettings)
-            sw.Close()
+            Using sw
+                sw.Write(sSettings)
+            End Using
             WriteSuccess = True
         Catch ex As Exception
             ErrHandler.WriteError("Error Writing Out Sessions to File in Tool Class. Error: " & ex.Message)

@@ -149,71 +149,74 @@ Public Class NotificationItem
         ''' <summary>
         ''' Recomputes the overall state from every stored notification and rebuilds both shared
         ''' arrays. It takes two passes over the same dictionary. The first counts the messages so
-        ''' aMessages can be sized exactly, and the second fills it. The dictionary must not change
-        ''' between the passes, or the count and the fill disagree. Example: with one unsuppressed
-        ''' severity 2 item, one suppressed severity 3 item and one severity 1 item, aMessages gets
-        ''' length 1, aNotifications gets length 3, and the result is Warning.
+        ''' aMessages can be sized exactly, and the second fills it. Both passes hold the dictionary's
+        ''' lock, so a notification arriving meanwhile waits and the count and the fill agree.
+        ''' Example: with one unsuppressed severity 2 item, one suppressed severity 3 item and one
+        ''' severity 1 item, aMessages gets length 1, aNotifications gets length 3, and the result is
+        ''' Warning.
         ''' </summary>
         Public Function GetHealthState() As HealthState
             Dim i, j, k As Integer
             Dim errMsg As WHSErrorMessage
             Dim errCnt As Integer = 0
 
-            k = 0
-            j = 0
-            i = 0
-            sError = ""
-            ReDim aNotifications(notificationItems.Count - 1)
-            For Each n1 As NotificationItem In notificationItems.Values()
-                ' Severity is a String property holding the numeric value of the enum, so it is
-                ' compared against 2 and 3 as numbers. IsSuppressed holds CStr of a Boolean, so
-                ' only the text "True" excludes an item.
-                If n1.Severity = 2 And n1.IsSuppressed <> "True" Then
-                    errCnt = errCnt + 1
-                ElseIf n1.Severity = 3 And n1.IsSuppressed <> "True" Then
-                    errCnt = errCnt + 1
-                End If
-            Next
-            ' When no item qualifies, errCnt is 0 and this gives an empty array of length 0, not
-            ' an error.
-            ReDim aMessages(errCnt - 1)
-            ' errCnt is reused from here on as the next free slot in aMessages.
-            errCnt = 0
-            For Each ni As NotificationItem In notificationItems.Values()
-                ' Severity 2 counts toward the Warning state and severity 3 toward ErrorMSG. Both
-                ' kinds go into aMessages in dictionary order.
-                If ni.Severity = 2 And ni.IsSuppressed <> "True" Then
-                    j = j + 1
-                    With ni
-                        errMsg = New WHSErrorMessage(.TextHeader, .TextDescription, .Severity)
-                        aMessages(errCnt) = errMsg
+            SyncLock notificationItems
+                k = 0
+                j = 0
+                i = 0
+                sError = ""
+                ReDim aNotifications(notificationItems.Count - 1)
+                For Each n1 As NotificationItem In notificationItems.Values()
+                    ' Severity is a String property holding the numeric value of the enum, so it is
+                    ' compared against 2 and 3 as numbers. IsSuppressed holds CStr of a Boolean, so
+                    ' only the text "True" excludes an item.
+                    If n1.Severity = 2 And n1.IsSuppressed <> "True" Then
                         errCnt = errCnt + 1
-                    End With
-                ElseIf ni.Severity = 3 And ni.IsSuppressed <> "True" Then
-                    i = i + 1
-                    With ni
-                        errMsg = New WHSErrorMessage(.TextHeader, .TextDescription, .Severity)
-                        aMessages(errCnt) = errMsg
+                    ElseIf n1.Severity = 3 And n1.IsSuppressed <> "True" Then
                         errCnt = errCnt + 1
-                    End With
-                End If
-                ' The state is re-evaluated after every item. One severity 3 item anywhere makes
-                ' the result ErrorMSG for the rest of the loop, because i never decreases.
-                ' Severity 2 items only produce Warning when there is no severity 3 item.
-                If i > 0 Then
-                    GetHealthState = HealthState.ErrorMSG
-                Else
-                    If j > 0 Then
-                        If i = 0 Then GetHealthState = HealthState.Warning
-                    Else
-                        GetHealthState = HealthState.Healthy
                     End If
-                End If
-                ' aNotifications takes every stored item, including suppressed ones and those of
-                ' other severities. Its length always equals notificationItems.Count.
-                aNotifications(k) = ni
-                k = k + 1
-            Next
+                Next
+                ' When no item qualifies, errCnt is 0 and this gives an empty array of length 0, not
+                ' an error.
+                ReDim aMessages(errCnt - 1)
+                ' errCnt is reused from here on as the next free slot in aMessages.
+                errCnt = 0
+                For Each ni As NotificationItem In notificationItems.Values()
+                    ' Severity 2 counts toward the Warning state and severity 3 toward ErrorMSG. Both
+                    ' kinds go into aMessages in dictionary order.
+                    If ni.Severity = 2 And ni.IsSuppressed <> "True" Then
+                        j = j + 1
+                        With ni
+                            errMsg = New WHSErrorMessage(.TextHeader, .TextDescription, .Severity)
+                            aMessages(errCnt) = errMsg
+                            errCnt = errCnt + 1
+                        End With
+                    ElseIf ni.Severity = 3 And ni.IsSuppressed <> "True" Then
+                        i = i + 1
+                        With ni
+                            errMsg = New WHSErrorMessage(.TextHeader, .TextDescription, .Severity)
+                            aMessages(errCnt) = errMsg
+                            errCnt = errCnt + 1
+                        End With
+                    End If
+                    ' The state is re-evaluated after every item. One severity 3 item anywhere makes
+                    ' the result ErrorMSG for the rest of the loop, because i never decreases.
+                    ' Severity 2 items only produce Warning when there is no severity 3 item.
+                    If i > 0 Then
+                        GetHealthState = HealthState.ErrorMSG
+                    Else
+                        If j > 0 Then
+                            If i = 0 Then GetHealthState = HealthState.Warning
+                        Else
+                            GetHealthState = HealthState.Healthy
+                        End If
+                    End If
+                    ' aNotifications takes every stored item, including suppressed ones and those of
+                    ' other severities. Its length always equals notificationItems.Count.
+                    aNotifications(k) = ni
+                    k = k + 1
+                Next
+            End SyncLock
         End Function
 
         ''' <summary>
@@ -231,16 +234,18 @@ Public Class NotificationItem
                                         ByVal helpLinkText As String) Implements INotificationCallback.NotificationChanged
             Dim ni As NotificationItem
             ni = New NotificationItem(UniqueID, Severity, IsSuppressed, textHeader, textDescription, helpFilename, helpSection, helpLinkText)
-            If Type = WHS_Notification_Type.WHSNotificationOn Then
-                ' The indexer overwrites an existing entry with the same UniqueID, so repeated On
-                ' events for one notification keep a single, latest copy.
-                notificationItems(ni.UniqueID) = ni
-            ElseIf Type = WHS_Notification_Type.WHSNotificationOff Then
-                ' An Off event for an ID that was never stored does nothing.
-                If notificationItems.ContainsKey(ni.UniqueID) Then
-                    notificationItems.Remove(ni.UniqueID)
+            SyncLock notificationItems
+                If Type = WHS_Notification_Type.WHSNotificationOn Then
+                    ' The indexer overwrites an existing entry with the same UniqueID, so repeated On
+                    ' events for one notification keep a single, latest copy.
+                    notificationItems(ni.UniqueID) = ni
+                ElseIf Type = WHS_Notification_Type.WHSNotificationOff Then
+                    ' An Off event for an ID that was never stored does nothing.
+                    If notificationItems.ContainsKey(ni.UniqueID) Then
+                        notificationItems.Remove(ni.UniqueID)
+                    End If
                 End If
-            End If
+            End SyncLock
         End Sub
 
         Public Sub BackupStateChanged(ByVal State As WHSBackupState) Implements INotificationCallback.BackupStateChanged

@@ -161,4 +161,20 @@ Public Class HealthStateTests
         c.NotificationChanged("crit", Microsoft.HomeServer.SDK.Interop.v1.WHS_Notification_Type.WHSNotificationOff, 0, 0, "", "", "", "", "")
         Assert.Equal(Health_Notifications.HealthState.Warning, c.GetHealthState())
     End Sub
+
+    <Fact>
+    Public Sub NotificationsArrivingWhileTheStateIsReadWait()
+        Dim c As New Health_Notifications.NotificationItem.NotificationCallBackClass()
+        Health_Notifications.NotificationItem.notificationItems.Clear()
+        Dim server As New Threading.Thread(
+            Sub()
+                For n As Integer = 1 To 20000
+                    c.NotificationChanged("n" & n Mod 7, CType(n Mod 2, Microsoft.HomeServer.SDK.Interop.v1.WHS_Notification_Type), Microsoft.HomeServer.SDK.Interop.v1.WHS_Notification_Severity.WHS_ERROR, 0, "h", "", "", "", "")
+                Next
+            End Sub)
+        server.Start()
+        While server.IsAlive
+            c.GetHealthState()
+        End While
+    End Sub
 End Class
