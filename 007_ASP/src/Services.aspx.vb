@@ -9,7 +9,7 @@ Partial Class Services
     Dim sServices As String
     Protected sPrevDeletedService As String
     Dim Tools As New cTools
-    Private Shared lService As Label
+    Private lService As Label
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Mono binds a ListView only once a request: on a postback the watched list comes back
         ' from view state, and a change binds it anew.
@@ -93,6 +93,7 @@ Partial Class Services
 
     Protected Sub lvServicesAdded_ItemCommand(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.ListViewCommandEventArgs) Handles lvServicesAdded.ItemCommand
         lService = DirectCast(e.Item.FindControl("lblServiceWatched"), Label)
+        ViewState("lService") = lService.Text
         pnlConfirm.Visible = True
     End Sub
 
@@ -107,8 +108,8 @@ Partial Class Services
         sListOfServices = sServices.Split("|")
         ReDim aServices(sListOfServices.GetUpperBound(0) - 1)
         For iCount = 0 To sListOfServices.GetUpperBound(0) - 1
-            iPos = sListOfServices(iCount).ToString.IndexOf(sRemoveService)
-            If iPos < 0 Then
+            iPos = sListOfServices(iCount).ToString.IndexOf(sRemoveService & ",")
+            If iPos <> 0 Then
                 sRebuild = sRebuild & sListOfServices(iCount) & "|"
             End If
         Next
@@ -121,7 +122,7 @@ Partial Class Services
     End Sub
 
     Protected Sub btnYes_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnYes.Click
-        RemoveService(lService.Text)
+        RemoveService(ViewState("lService"))
         pnlConfirm.Visible = False
         Page.Response.Redirect(Me.Page.Request.Url.ToString(), True)
 

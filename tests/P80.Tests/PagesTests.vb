@@ -44,6 +44,16 @@ Public Class PagesTests
         b.Post(b.Name("btnYes"), "Yes")
         Assert.Equal(302, b.Status)
         Assert.Equal("", File.ReadAllText(Path.Combine(site.SiteFolder, "App_Data", "Services.txt")))
+        File.WriteAllText(Path.Combine(site.SiteFolder, "App_Data", "Services.txt"), "Fax,,|Fax Monitor,fax.png,|W3SVC,,|")
+        Dim other As New Browser(site)
+        b.Get("Services.aspx")
+        other.Get("Services.aspx")
+        b.Post("__EVENTTARGET", b.Name("lvServicesAdded$ctl01$lnkDeleteService"))
+        other.Post("__EVENTTARGET", other.Name("lvServicesAdded$ctl03$lnkDeleteService"))
+        b.Post(b.Name("btnYes"), "Yes")
+        Assert.Equal("Fax Monitor,fax.png,|W3SVC,,|", File.ReadAllText(Path.Combine(site.SiteFolder, "App_Data", "Services.txt")))
+        other.Post(other.Name("btnYes"), "Yes")
+        Assert.Equal("Fax Monitor,fax.png,|", File.ReadAllText(Path.Combine(site.SiteFolder, "App_Data", "Services.txt")))
     End Sub
 
     <Fact>
