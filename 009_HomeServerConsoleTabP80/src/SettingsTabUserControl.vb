@@ -83,7 +83,7 @@ Public Class SettingsTabUserControl
         End If
 
         'Read User vs Admin vs Public
-        '<allow users="P80" />
+        '<allow roles="P80" />
         Dim mySecDoc As XmlDocument
 
         mySecDoc = New XmlDocument
@@ -92,13 +92,13 @@ Public Class SettingsTabUserControl
         'Check for Private
         Dim aNode As XmlNode
         Dim bNode As XmlNode
-        ' The detection order matters. Private is read from an allow users="P80" rule, Public from
+        ' The detection order matters. Private is read from an allow roles="P80" rule, Public from
         ' a P80 link in the home list, and anything else is WHS Users. Comment and text nodes have
         ' Nothing for Attributes, hence the checks.
         For Each aNode In mySecDoc.SelectSingleNode("//configuration/system.web/authorization")
             If Not (aNode.Attributes Is Nothing) Then
-                If Not (aNode.Attributes("users") Is Nothing) Then
-                    If aNode.Attributes("users").InnerText = "P80" Then
+                If Not (aNode.Attributes("roles") Is Nothing) Then
+                    If aNode.Attributes("roles").InnerText = "P80" Then
                         ' Each Checked set that changes state raises that button's CheckedChanged
                         ' handler, so opening the tab reapplies the detected mode to both link
                         ' lists and web.config.
@@ -400,8 +400,9 @@ Public Class SettingsTabUserControl
         ' account name.
         For Each member In CType(members, IEnumerable)
             ' Create a DirectoryEntry object for each member.
-            Dim user As New DirectoryEntry(member)
-            lstGranted.Items.Add(user.Name)
+            Using user As New DirectoryEntry(member)
+                lstGranted.Items.Add(user.Name)
+            End Using
         Next member
 
     End Sub
@@ -430,24 +431,29 @@ Public Class SettingsTabUserControl
         ' lstGranted, so lstGranted must be filled first.
         For Each RDMember In CType(RDMembers, IEnumerable)
             ' Create a DirectoryEntry object for each member.
-            Dim RDUser As New DirectoryEntry(RDMember)
+            Using RDUser As New DirectoryEntry(RDMember)
 
-            'Only add users not already granted
-            If Not lstGranted.Items.Contains(RDUser.Name) Then
-                lstNoAccess.Items.Add(RDUser.Name)
-            End If
+                'Only add users not already granted
+                If Not lstGranted.Items.Contains(RDUser.Name) Then
+                    lstNoAccess.Items.Add(RDUser.Name)
+                End If
+            End Using
         Next RDMember
     End Sub
 
     Private Sub lstNoAccess_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles lstNoAccess.DoubleClick
         If lstNoAccess.SelectedItem <> "" Then
-            Dim pcDir As New DirectoryServices.DirectoryEntry("WinNT://" & Environment.MachineName & ",computer")
-            Dim group As System.DirectoryServices.DirectoryEntry = pcDir.Children.Find("P80", "group")
-            Dim name As String = CStr(lstNoAccess.SelectedItem)
-            Dim user As System.DirectoryServices.DirectoryEntry = pcDir.Children.Find(name, "user")
-            'Add P80 from group
-            group.Invoke("Add", New Object() {user.Path.ToString})
-            group.CommitChanges()
+            Try
+                Dim pcDir As New DirectoryServices.DirectoryEntry("WinNT://" & Environment.MachineName & ",computer")
+                Dim group As System.DirectoryServices.DirectoryEntry = pcDir.Children.Find("P80", "group")
+                Dim name As String = CStr(lstNoAccess.SelectedItem)
+                Dim user As System.DirectoryServices.DirectoryEntry = pcDir.Children.Find(name, "user")
+                'Add P80 from group
+                group.Invoke("Add", New Object() {user.Path.ToString})
+                group.CommitChanges()
+            Catch
+                'A group, or an account that cannot be added, stays where it is.
+            End Try
             BuildGrantedList()
             BuildRemoteDesktopUsers()
         End If
@@ -483,7 +489,7 @@ Public Class SettingsTabUserControl
         'if else most likely private
         'would be <configuration><system.web><authorization>
         '<deny users="?" /> ---deny anonymous users
-        '<allow users="P80" /> ---use group= for roles
+        '<allow roles="P80" /> ---allow the members of the P80 group
         '<deny users="*" /> ---deny everyone else
         '</authorization></system.web></configuration>
 
@@ -534,7 +540,7 @@ Public Class SettingsTabUserControl
                 authorizationAllowWHSUsers = appConfigDoc.CreateNode(XmlNodeType.Element, "allow", "")
                 AuthAllowName = appConfigDoc.CreateAttribute("users")
                 AuthAllowWhsConfig = appConfigDoc.CreateAttribute("users")
-                AuthAllowP80Config = appConfigDoc.CreateAttribute("users")
+                AuthAllowP80Config = appConfigDoc.CreateAttribute("roles")
                 AuthAllowName.Value = "?" 'deny Anonymous
                 AuthAllowWhsConfig.Value = "*" 'deny all other users
                 AuthAllowP80Config.Value = "P80" 'Allow users in P80 security group

@@ -8,6 +8,7 @@ Imports System.Xml
 Namespace System.DirectoryServices
 
     Public Class DirectoryEntry
+        Inherits Global.System.ComponentModel.Component
         Public ReadOnly Path As String
         Private ReadOnly changes As New Dictionary(Of String, Object)
         Private isNew As Boolean

@@ -108,7 +108,16 @@ Public Class ConsoleTabTests
         Assert.Equal({"Shared Folders"}, Links("home"))
         Assert.Equal({"Shared Folders", "P80"}, Links("remote"))
         Find(Of RadioButton)(tab, "btnPrivate").Checked = True
-        Assert.Equal("<deny users=""?"" /><allow users=""P80"" /><deny users=""*"" />", Authorization())
+        Assert.Equal("<deny users=""?"" /><allow roles=""P80"" /><deny users=""*"" />", Authorization())
+        Using site As New RulesSite(Authorization())
+            Dim b As New Browser(site) With {.User = "alice"}
+            b.Get("Config.aspx")
+            Assert.Equal(200, b.Status)
+            b.User = "bob"
+            b.Get("Config.aspx")
+            Assert.Equal(401, b.Status)
+        End Using
+        Assert.True(Find(Of RadioButton)(Open(), "btnPrivate").Checked)
         Assert.Equal({"Shared Folders"}, Links("home"))
         Assert.Equal({"Shared Folders", "P80"}, Links("remote"))
         Find(Of RadioButton)(tab, "btnPublic").Checked = True

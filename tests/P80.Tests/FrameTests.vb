@@ -58,12 +58,21 @@ Public Class FrameTests
     End Sub
 End Class
 
-''' <summary>A site whose web.config refuses anonymous users and names users "P80".</summary>
-Public Class P80GroupSite
+''' <summary>A site whose web.config authorization holds the given rules.</summary>
+Public Class RulesSite
     Inherits Site
 
+    Public Sub New(ByVal rules As String)
+        MyBase.New(Function(config) config.Replace("<allow users=""*"" />", rules))
+    End Sub
+End Class
+
+''' <summary>A site whose web.config refuses anonymous users and names users "P80".</summary>
+Public Class P80GroupSite
+    Inherits RulesSite
+
     Public Sub New()
-        MyBase.New(Function(config) config.Replace("<allow users=""*"" />", "<deny users=""?"" /><allow users=""P80"" />"))
+        MyBase.New("<deny users=""?"" /><allow users=""P80"" />")
     End Sub
 End Class
 

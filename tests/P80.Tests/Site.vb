@@ -44,7 +44,7 @@ Public Class Site
                 Dim r As HttpWebResponse = CType(WebRequest.Create(Url("P80.master")).GetResponse(), HttpWebResponse)
                 r.Close()
                 Exit For
-            Catch ex As WebException When ex.Response IsNot Nothing
+            Catch ex As WebException When ex.Response IsNot Nothing AndAlso CType(ex.Response, HttpWebResponse).StatusCode <> HttpStatusCode.BadGateway
                 Exit For
             Catch ex As WebException
                 Threading.Thread.Sleep(500)
