@@ -48,7 +48,7 @@ Public Class Config
 
         ' Get Values to save to Config
 
-        If txtRate.Text = "" Then
+        If Not Integer.TryParse(txtRate.Text, Rate) Then
             Rate = "30"
         Else
             ' The text is converted to Integer, so "45" is saved as 45.

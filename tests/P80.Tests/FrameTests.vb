@@ -29,6 +29,9 @@ Public Class FrameTests
         Assert.Contains("<option selected=""selected"" value=""~/css/expanded.css"">", b.Page)
         Assert.Contains("value=""45""", b.Page)
         Assert.Contains("value=""Downloads""", b.Page)
+        b.Post(b.Name("txtRate"), "soon", b.Name("btnConfigSave"), "Save")
+        Assert.Equal("/Default.aspx", b.Location)
+        Assert.Contains(",Rate=30,", File.ReadAllText(Path.Combine(site.SiteFolder, "App_Data", "Config.txt")))
     End Sub
 
     <Fact>
