@@ -82,20 +82,26 @@ Partial Public Class P80
     Public Shared Function IsUserInGroup(ByVal username As String, ByVal groupname As String, ByVal type As ContextType) As Boolean
         Dim ctx As New PrincipalContext(type)
         Dim grp As GroupPrincipal = Nothing
-        Dim user As UserPrincipal
+        Dim user As UserPrincipal = Nothing
         Dim bFound As Boolean
 
-        user = UserPrincipal.FindByIdentity(ctx, IdentityType.SamAccountName, username)
-        grp = GroupPrincipal.FindByIdentity(ctx, groupname)
+        Try
+            user = UserPrincipal.FindByIdentity(ctx, IdentityType.SamAccountName, username)
+            grp = GroupPrincipal.FindByIdentity(ctx, groupname)
 
-        ' An unknown user or group counts as not a member, and that user is redirected.
-        If user Is Nothing OrElse grp Is Nothing Then
-            Return False
-        End If
+            ' An unknown user or group counts as not a member, and that user is redirected.
+            If user Is Nothing OrElse grp Is Nothing Then
+                Return False
+            End If
 
-        bFound = user.IsMemberOf(grp)
+            bFound = user.IsMemberOf(grp)
 
-        Return bFound
+            Return bFound
+        Finally
+            If user IsNot Nothing Then user.Dispose()
+            If grp IsNot Nothing Then grp.Dispose()
+            ctx.Dispose()
+        End Try
 
     End Function
 

@@ -16,15 +16,25 @@ Namespace System.DirectoryServices.AccountManagement
     End Enum
 
     Public Class PrincipalContext
+        Implements IDisposable
         Public ReadOnly ContextType As ContextType
 
         Public Sub New(ByVal contextType As ContextType)
             Me.ContextType = contextType
         End Sub
+
+        ''' <summary>Nothing to release: the host data is read on each call.</summary>
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
     End Class
 
     Public MustInherit Class Principal
+        Implements IDisposable
         Public Property Name As String
+
+        ''' <summary>Nothing to release: the host data is read on each call.</summary>
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
 
         ''' <summary>An account name without its machine or domain part ("SERVER\bob" is "bob").</summary>
         Protected Shared Function AccountName(ByVal identity As String) As String
