@@ -27,7 +27,7 @@ Public Class Users
             lvUsers.DataSource = oWHSUsers
             lvUsers.DataBind()
         Catch ex As Exception
-
+            ErrHandler.WriteError("Error happened trying to list the users on the users page. Error: " & ex.Message)
         End Try
 
     End Sub
