@@ -4,7 +4,7 @@
 ''' </summary>
 Public Class ErrHandler
     Public Shared Sub WriteError(ByVal errorMessage As String)
-        Dim sFolder As String = System.Web.HttpContext.Current.Server.MapPath("").ToString & System.Configuration.ConfigurationManager.AppSettings("Error")
+        Dim sFolder As String = System.Web.HttpContext.Current.Server.MapPath("") & System.Configuration.ConfigurationManager.AppSettings("Error")
         System.IO.Directory.CreateDirectory(sFolder)
         Using sw As New System.IO.StreamWriter(sFolder & Date.Today.ToString("yyyy-MM-dd") & ".txt", True)
             sw.WriteLine(DateTime.Now.ToString() & " - " & errorMessage)

@@ -573,13 +573,13 @@ Public Class cTools
         ' MapPath("") is the physical folder of the current request, so this constructor fails
         ' outside an HTTP request. Each appSettings value is appended as is, so it must begin with
         ' a path separator. A missing key leaves just the folder path.
-        sServicesFile = System.Web.HttpContext.Current.Server.MapPath("").ToString & System.Configuration.ConfigurationManager.AppSettings("Services")
-        sConfigFile = System.Web.HttpContext.Current.Server.MapPath("").ToString & System.Configuration.ConfigurationManager.AppSettings("Config")
+        sServicesFile = System.Web.HttpContext.Current.Server.MapPath("") & System.Configuration.ConfigurationManager.AppSettings("Services")
+        sConfigFile = System.Web.HttpContext.Current.Server.MapPath("") & System.Configuration.ConfigurationManager.AppSettings("Config")
         ' The Error setting is used in two ways. ReadInText adds a date and ".txt" to it, while
         ' GetDirSize, CountFiles and DeleteFiles open it as a folder. Its value must therefore
         ' work both as a folder path and as a file-name prefix.
-        sErrorFile = System.Web.HttpContext.Current.Server.MapPath("").ToString & System.Configuration.ConfigurationManager.AppSettings("Error")
-        sCloudberryFile = System.Web.HttpContext.Current.Server.MapPath("").ToString & System.Configuration.ConfigurationManager.AppSettings("Cloudberry")
+        sErrorFile = System.Web.HttpContext.Current.Server.MapPath("") & System.Configuration.ConfigurationManager.AppSettings("Error")
+        sCloudberryFile = System.Web.HttpContext.Current.Server.MapPath("") & System.Configuration.ConfigurationManager.AppSettings("Cloudberry")
     End Sub
 
 #End Region
@@ -606,7 +606,7 @@ Public Class cTools
                 Case "Japanese"
                     sCult = "ja-JP"
             End Select
-            System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(sCult.ToString)
+            System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(sCult)
             ' The UI culture is matched to the formatting culture so that resource lookups use the
             ' same language as dates and numbers.
             System.Threading.Thread.CurrentThread.CurrentUICulture = System.Threading.Thread.CurrentThread.CurrentCulture
@@ -749,8 +749,6 @@ Public Class cTools
                 Catch
                 End Try
             Next
-
-            lFiles = lFiles
         Catch ex As Exception
             ErrHandler.WriteError("Error Counting Files in Tools Class. Error: " & ex.Message)
         End Try
@@ -820,14 +818,14 @@ Public Class cTools
     'Purpose: To get all details on user's CloudBerry backup plans and store in config file
     '*****************************************************************************************************
     Public Function WriteCBPlans() As Boolean
-        Dim SourceFile As String = "C:\Documents and Settings\Administrator\Local Settings\Application Data\CloudBerry Online Backup\"
+        Dim sSettingsFolder As String = "C:\Documents and Settings\Administrator\Local Settings\Application Data\CloudBerry Online Backup\"
 
         ' If the backup data folder is absent, the method returns False and the Cloudberry file is
         ' left untouched.
-        If System.IO.Directory.Exists(SourceFile) = True Then
+        If System.IO.Directory.Exists(sSettingsFolder) = True Then
             ' The settings folder must be set before GetBackupPlans is called, so that the plans
             ' are read from this folder.
-            CloudBerryLab.Backup.Engine.EngineSettings.SettingsFolder = "C:\Documents and Settings\Administrator\Local Settings\Application Data\CloudBerry Online Backup\"
+            CloudBerryLab.Backup.Engine.EngineSettings.SettingsFolder = sSettingsFolder
             Dim cbCollection As CloudBerryLab.Backup.API.BackupPlan()
             ' Starting from Nothing is harmless because VB string concatenation treats Nothing as
             ' empty text.
@@ -847,7 +845,7 @@ Public Class cTools
                 cbplans += cbObject.Status.CurrentStatus & ","
                 cbplans += cbObject.Status.LastRunResultDescription + ","
                 cbplans += cbObject.Status.Progress & ","
-                cbplans += (cbObject.Status.LastRunResult).ToString + ","
+                cbplans += cbObject.Status.LastRunResult.ToString + ","
                 cbplans += cbObject.Status.ElapsedTime.ToString + ","
                 cbplans += cbObject.Status.LastRunTime & ","
                 cbplans += cbObject.Status.DataSize & ","

@@ -1,5 +1,4 @@
 Imports Microsoft.HomeServer.SDK.Interop.v1
-Imports CloudBerry.Backup.API
 
 ''' <summary>
 ''' Healthy must stay 0. If notificationItems is empty the loop never runs, and GetHealthState
