@@ -204,7 +204,7 @@ Public Class _Default
             'Gets information about the disks on the WHS machine
             GetDisks()
 
-            'Adds the computers to the Computers Radgrid
+            'Adds the computers to the Computers list
             ListComputers()
 
             'Code implementing notifications
@@ -230,9 +230,9 @@ Public Class _Default
 
         'If the user decides to use the Torrent function on the config page, this part shows if they choose it to be enabled.
         If Session("Torrent") = "Enabled" Then
-            pnlTorrents.Visible = "True"
+            pnlTorrents.Visible = True
         Else
-            pnlTorrents.Visible = "False"
+            pnlTorrents.Visible = False
         End If
 
         'Labels for Webpage
@@ -254,7 +254,7 @@ Public Class _Default
         Dim ctools As cTools = New cTools
 
         Dim sConfigPath As String
-        sConfigPath = Server.MapPath("").ToString & ConfigurationManager.AppSettings("Config")
+        sConfigPath = Server.MapPath("") & ConfigurationManager.AppSettings("Config")
 
         Dim intPosition As Integer
         'Checks to see if the configuration file is found in the location
@@ -351,19 +351,19 @@ Public Class _Default
     End Sub
 
     Private Sub QSMInfo()
-        'Beta 2.1 - Code to display WHS storage on the summary page.
-        Dim left As Long, shared_clusters As Long
-        Microsoft.HomeServer.Controls.QSM.QSMMgr.GetSharedFoldersSize(shared_clusters, left)
+        'Code to display WHS storage on the summary page.
+        Dim duplicationSize As Long, sharedSize As Long
+        Microsoft.HomeServer.Controls.QSM.QSMMgr.GetSharedFoldersSize(sharedSize, duplicationSize)
 
         lblBackupSize.Text = Microsoft.HomeServer.MiscUtils.LegibleSize(Microsoft.HomeServer.Controls.QSM.QSMMgr.GetBackupSize(), 2, 6)
-        lblSharedFolderSize.Text = Microsoft.HomeServer.MiscUtils.LegibleSize(shared_clusters, 2, 6)
-        lblFolderDupeSize.Text = Microsoft.HomeServer.MiscUtils.LegibleSize(left, 2, 6)
+        lblSharedFolderSize.Text = Microsoft.HomeServer.MiscUtils.LegibleSize(sharedSize, 2, 6)
+        lblFolderDupeSize.Text = Microsoft.HomeServer.MiscUtils.LegibleSize(duplicationSize, 2, 6)
         lblTotalSize.Text = Microsoft.HomeServer.MiscUtils.LegibleSize(Microsoft.HomeServer.Controls.QSM.QSMMgr.GetStorageSize(), 2, 6)
         lblTotalFree.Text = Microsoft.HomeServer.MiscUtils.LegibleSize(Microsoft.HomeServer.Controls.QSM.QSMMgr.GetStorageFreeSpace(), 2, 6)
         lblTotalUsed.Text = Microsoft.HomeServer.MiscUtils.LegibleSize(Microsoft.HomeServer.Controls.QSM.QSMMgr.GetStorageUsedSpace(), 2, 6)
-        Dim backupPercent As Double = Math.Round((CType(Microsoft.HomeServer.Controls.QSM.QSMMgr.GetStorageUsedSpace(), Double) / CType(Microsoft.HomeServer.Controls.QSM.QSMMgr.GetStorageSize(), Double)) * 100, 0)
+        Dim usedPercent As Double = Math.Round((CType(Microsoft.HomeServer.Controls.QSM.QSMMgr.GetStorageUsedSpace(), Double) / CType(Microsoft.HomeServer.Controls.QSM.QSMMgr.GetStorageSize(), Double)) * 100, 0)
         Dim freePercent As Double = Math.Round((CType(Microsoft.HomeServer.Controls.QSM.QSMMgr.GetStorageFreeSpace(), Double) / CType(Microsoft.HomeServer.Controls.QSM.QSMMgr.GetStorageSize(), Double)) * 100, 0)
-        lblPercentUsed.Text = " - (" & backupPercent & "%)"
+        lblPercentUsed.Text = " - (" & usedPercent & "%)"
         lblPercentFree.Text = " - (" & freePercent & "%)"
         lblGlobalStatus.Text = lblGlobalStatus.Text & QSMMgr.GetGlobalStatus()
     End Sub
@@ -374,15 +374,13 @@ Public Class _Default
         startBackupTime = objWHSInfo.GetBackupStartTime()
 
         'This get the time in military time it will convert it to regular time
-        Dim startBackup As DateTime = TimeValue("12:00 am")
-        Dim completionTime As DateTime = startBackup.AddMinutes(objWHSInfo.GetBackupStartTime)
-        'Beta-2-1 Fixing Backup Info Table to Show information on the Summary Page
-        lblBackupStart.Text = lblBackupStart.Text & completionTime
-        lblBackupComplete.Text = lblBackupComplete.Text & completionTime.AddMinutes(objWHSInfo.GetBackupEstimatedCompletionTime())
+        Dim midnight As DateTime = TimeValue("12:00 am")
+        Dim startTime As DateTime = midnight.AddMinutes(startBackupTime)
+        lblBackupStart.Text = lblBackupStart.Text & startTime
+        lblBackupComplete.Text = lblBackupComplete.Text & startTime.AddMinutes(objWHSInfo.GetBackupEstimatedCompletionTime())
     End Sub
 
     Private Sub GetDisks()
-        Dim objWHSInfo As New WHSInfoClass()
         Dim disks() = Microsoft.HomeServer.Controls.QSM.QSMMgr.GetDisks()
 
         Dim pervalue As Double
@@ -391,7 +389,6 @@ Public Class _Default
         Dim mdd() As GetDisks
 
         Dim p As Integer = 0
-        ReDim mdd(1)
         ReDim mdd(disks.Length - 1)
 
         Dim mdp As GetDisks
@@ -399,8 +396,8 @@ Public Class _Default
         For Each md As Microsoft.HomeServer.Controls.QSM.Disk In disks
             With md
                 'Creates information percentage for display
-                pervalue = Math.Round(CType(md.UsedSpace, Double) / CType(md.Capacity, Double) * 100, 0)
-                perfreeValue = Math.Round(CType(md.FreeSpace, Double) / CType(md.Capacity, Double) * 100, 0)
+                pervalue = Math.Round(.UsedSpace / .Capacity * 100, 0)
+                perfreeValue = Math.Round(.FreeSpace / .Capacity * 100, 0)
 
                 'Populates information for the disk repeater located in the config tab
                 mdp = New GetDisks(CInt(.BusType), MiscUtils.LegibleSize(.Capacity, 2, 6), MiscUtils.LegibleSize(.FreeSpace, 2, 6), .ID, .IsConnected, .IsExternal, .IsHidden, .IsUsedByBackupDatabase, .Location, .MountPath, .Name, .QsmDisk.ToString(), CInt(.Role), CInt(.Status), .StatusText, .SystemId, MiscUtils.LegibleSize(.UsedSpace, 2, 6), CInt(perfreeValue), CInt(pervalue))
@@ -443,7 +440,6 @@ Public Class _Default
 
         Dim objComputers() As WHSComputers
         Dim objComputer As WHSComputers
-        ReDim objComputers(1)
         Dim p As Integer = 0
         ReDim objComputers(objComputerInfo.Length - 1)
 
@@ -584,7 +580,6 @@ Public Class _Default
         Dim iEng As New AutoExitEngine()
 
         Dim sinfo As New AutoExitShutdownInfo()
-        'Beta 2-1 Fix for Crashing
         sinfo.Machine = sMachineIP
         Select Case sType
 
@@ -648,7 +643,6 @@ Public Class _Default
     Protected Sub lvComputers_ItemCommand(sender As Object, e As System.Web.UI.WebControls.ListViewCommandEventArgs) Handles lvComputers.ItemCommand
         'Gathers information on which Automatic exit action was acted on.
         Dim sCommand As String = e.CommandArgument.ToString()
-        'Beta 2.1 Adding AutoExit Message functionality
         Select Case sCommand
             Case "AEMessage"
                 'Shows AE message Pending Action
@@ -744,21 +738,17 @@ Public Class _Default
         Microsoft.HomeServer.Common.Client.QShutdown.Reboot()
     End Sub
 
-    Private Function ReadStringFromRegistry(key As String, name As [String]) As [String]
+    Private Function ReadStringFromRegistry(key As String, name As String) As String
         Dim result As String = ""
         Try
 
-            Dim testKey As RegistryKey = Registry.LocalMachine.OpenSubKey(key, False)
-            If testKey IsNot Nothing Then
-                Dim sdkReg As RegistryKey = testKey
-
-                Dim str As String = sdkReg.GetValue(name, DirectCast("", String)).[ToString]()
-                sdkReg.Close()
-
-                result = str
+            Dim regKey As RegistryKey = Registry.LocalMachine.OpenSubKey(key, False)
+            If regKey IsNot Nothing Then
+                result = regKey.GetValue(name, "").ToString()
+                regKey.Close()
             End If
         Catch
-            result = [String].Empty
+            result = String.Empty
         End Try
         Return result
     End Function
@@ -767,18 +757,16 @@ Public Class _Default
         Try
             Dim MacAddress As String = "00:00:00:00:00:00"
 
-            Dim foundIt As Boolean = False
-            Dim testKey As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows Home Server\Transport\Clients")
-            Dim subs As String() = testKey.GetSubKeyNames()
+            Dim clientsKey As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows Home Server\Transport\Clients")
+            Dim subs As String() = clientsKey.GetSubKeyNames()
             For Each s As String In subs
                 Dim testName As String = ReadStringFromRegistry("SOFTWARE\Microsoft\Windows Home Server\Transport\Clients\" & s, "MachineName")
                 If testName.Equals(computerName, StringComparison.OrdinalIgnoreCase) Then
                     MacAddress = ReadStringFromRegistry("SOFTWARE\Microsoft\Windows Home Server\Transport\Clients\" & s, "MACAddress")
-                    foundIt = True
                     Exit For
                 End If
             Next
-            testKey.Close()
+            clientsKey.Close()
 
             Return MacAddress
         Catch ex As Exception
@@ -819,7 +807,6 @@ Public Class _Default
         'Split each entry in the file into an array
         Select Case sCommand
             Case Else
-                Dim MyReader As Object
                 sfileContents = ctool.ReadInText("Cloudberry", "")
 
                 '   Place line into an array called sRows which is divided when there is a | symbol.  The array split and type differ greatly for the type of document to split
@@ -854,7 +841,7 @@ Public Class _Default
     End Sub
 
     Protected Sub btnCBHideDetails_Click(sender As Object, e As EventArgs) Handles btnCBHideDetails.Click
-        pnlCloudberryDetails.Visible = "False"
+        pnlCloudberryDetails.Visible = False
         'Reload the plans
         ReadCBPlans()
     End Sub
@@ -864,10 +851,10 @@ Public Class _Default
     End Sub
 
     Sub RefreshCloudberry()
-        Dim p80 As cTools = New cTools
+        Dim ctool As cTools = New cTools
         Dim done As Boolean
 
-        done = p80.WriteCBPlans()
+        done = ctool.WriteCBPlans()
 
         'Populates Cloudberry Plan List
         If done Then
@@ -893,15 +880,12 @@ Public Class _Default
         Dim intTotalFileCount As Long
         Dim intTotalFileSize As Long
 
-        Dim p80 As cTools = New cTools
-
-        If File.Exists(HttpContext.Current.Server.MapPath("").ToString & ConfigurationManager.AppSettings("Cloudberry")) Then
+        If File.Exists(HttpContext.Current.Server.MapPath("") & ConfigurationManager.AppSettings("Cloudberry")) Then
             Try
                 'Data Management
                 'Break out the data file into columns and rows
                 'Split each entry in the file into an array
                 btnCBData.Text = "Refresh Info"
-                Dim MyReader As Object
                 sfileContents = ctool.ReadInText("Cloudberry", "")
 
                 '   Place line into an array called sRows which is divided when there is a | symbol.  The array split and type differ greatly for the type of document to split
@@ -927,7 +911,7 @@ Public Class _Default
                 Return True
             End Try
         Else
-            p80.WriteCBPlans()
+            ctool.WriteCBPlans()
         End If
 
 
@@ -942,8 +926,8 @@ Public Class _Default
 
         If sTorrent <> "" Then
             If Session("TLocation") IsNot Nothing AndAlso Session("TLocation").ToString <> "" Then
-                sShare = ("\\localhost\" & Session("TLocation").ToString)
-                If Directory.Exists("\\localhost\" & Session("TLocation").ToString) Then
+                sShare = "\\localhost\" & Session("TLocation").ToString
+                If Directory.Exists(sShare) Then
                     sTorrentFile = sTorrent.Substring(sTorrent.LastIndexOf("/"c) + 1)
 
                     ' Download an url to a file
@@ -959,19 +943,19 @@ Public Class _Default
                         fileReader = GetBytesFromUrl(sTorrent)
                         Dim myWebClient As New WebClient()
                         myWebClient.DownloadFile(sTorrent, sTargetPath)
-                        pnlTorrent.Visible = "True"
+                        pnlTorrent.Visible = True
                         lblTorrentUploaded.Text = sTorrentFile & " was uploaded to " & sShare
                         txtTorrent.Text = ""
                     Catch
-                        pnlTorrentError.Visible = "True"
+                        pnlTorrentError.Visible = True
                         lblTorrentError.Text = "There was an issue with the torrent file. Please check the url again and make sure it is correct."
                     End Try
                 Else
-                    pnlTorrentError.Visible = "True"
+                    pnlTorrentError.Visible = True
                     lblTorrentError.Text = "The location to save Torrents does not exist. Please set a valid share location to save torrents in the configuration page of P80."
                 End If
             Else
-                pnlTorrentError.Visible = "True"
+                pnlTorrentError.Visible = True
                 lblTorrentError.Text = "The location to save Torrents was not set in the config page. Please set the share location to save torrents in the configuration page of P80."
             End If
         End If
@@ -1003,10 +987,10 @@ Public Class _Default
     End Sub
 
     Protected Sub btnCloseTorrentMessage_Click(sender As Object, e As EventArgs) Handles btnCloseTorrentMessage.Click
-        pnlTorrent.Visible = "False"
+        pnlTorrent.Visible = False
     End Sub
 
     Protected Sub btnCloseTorrentError_Click(sender As Object, e As EventArgs) Handles btnCloseTorrentError.Click
-        pnlTorrentError.Visible = "False"
+        pnlTorrentError.Visible = False
     End Sub
 End Class

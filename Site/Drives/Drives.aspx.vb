@@ -20,8 +20,8 @@ Public Class Drives
         For Each md As Microsoft.HomeServer.Controls.QSM.Disk In disks
             With md
                 'Creates information percentage for display
-                Dim pervalue As Double = Math.Round(CType(.UsedSpace, Double) / CType(.Capacity, Double) * 100, 0)
-                Dim perfreeValue As Double = Math.Round(CType(.FreeSpace, Double) / CType(.Capacity, Double) * 100, 0)
+                Dim pervalue As Double = Math.Round(.UsedSpace / .Capacity * 100, 0)
+                Dim perfreeValue As Double = Math.Round(.FreeSpace / .Capacity * 100, 0)
                 mdd(p) = New GetDisks(CInt(.BusType), MiscUtils.LegibleSize(.Capacity, 2, 6), MiscUtils.LegibleSize(.FreeSpace, 2, 6), .ID, .IsConnected, .IsExternal, .IsHidden, .IsUsedByBackupDatabase, .Location, .MountPath, .Name, .QsmDisk.ToString(), CInt(.Role), CInt(.Status), .StatusText, .SystemId, MiscUtils.LegibleSize(.UsedSpace, 2, 6), CInt(perfreeValue), CInt(pervalue))
             End With
             p = p + 1

@@ -235,9 +235,7 @@ Namespace ASP
             ' the request's culture.
             Me.InitializeCulture()
             Me.AddContentTemplate("head", New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf Me.__BuildControlContent1)))
-            ' The builder named __BuildControlTitle fills cphRefresh, and __BuildControlContent4
-            ' fills "title". The names do not match the placeholders, so go by these pairings.
-            Me.AddContentTemplate("cphRefresh", New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf Me.__BuildControlTitle)))
+            Me.AddContentTemplate("cphRefresh", New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf Me.__BuildControlContent2)))
             Me.AddContentTemplate("title", New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf Me.__BuildControlContent4)))
             Me.AddContentTemplate("cphBody", New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf Me.__BuildControlBody)))
             Dim parser As IParserAccessor = __ctrl

@@ -1,5 +1,4 @@
 Imports Microsoft.HomeServer.SDK.Interop.v1
-Imports Microsoft.HomeServer.SDK.Interop.WSS.Migration
 Imports Microsoft.Win32
 Imports System.ServiceProcess
 Imports System.Web.UI.WebControls
@@ -14,23 +13,16 @@ Partial Public Class default_aspx
     Private Shared __initialized As Boolean
     Private Shared __fileDependencies As Object
 
-#Region "Classes"
-
-
-#End Region
-
 #Region "Methods"
 
     Public Function Online(ByVal i As String, ByVal Description As String) As String
-
-        Dim bTmp As Boolean = True
 
         ' Only the exact text "Yes" counts as online. "yes", "No" and Nothing all take the offline
         ' branch.
         If i = "Yes" Then
             'Online PC
-            Select Case bTmp
-                Case Instr(1, Description, "Desktop")
+            Select Case True
+                Case InStr(1, Description, "Desktop")
                     Return ".\images\PC-online.jpg"
                 Case InStr(1, Description, "Laptop")
                     Return ".\images\Laptop-online.jpg"
@@ -55,8 +47,8 @@ Partial Public Class default_aspx
             End Select
         Else
             'Offline PC
-            Select Case bTmp
-                Case Instr(1, Description, "Desktop")
+            Select Case True
+                Case InStr(1, Description, "Desktop")
                     Return ".\images\PC-offline.jpg"
                 Case InStr(1, Description, "Laptop")
                     Return ".\images\Laptop-offline.jpg"
@@ -311,7 +303,7 @@ Partial Public Class default_aspx
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>
-    Private Sub __BuildControlTitle(ByVal __ctrl As Control)
+    Private Sub __BuildControlContent2(ByVal __ctrl As Control)
         Dim parser As IParserAccessor = __ctrl
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    <div class=""refresh"">"))
         parser.AddParsedSubObject(__BuildControlchkRefresh())
