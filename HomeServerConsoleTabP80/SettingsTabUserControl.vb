@@ -5,7 +5,6 @@ Imports System.Xml
 Imports System.Security.AccessControl
 Imports System.Runtime.InteropServices
 Imports System.DirectoryServices
-Imports System.DirectoryServices.ActiveDirectory
 Imports System.Security.Principal
 Imports Microsoft.Win32
 
@@ -15,7 +14,7 @@ Public Class SettingsTabUserControl
     Private m_consoleServices As IConsoleServices
     ''' <summary>
     ''' This is the home page link list and sPrivateFile is the remote page list. Both must have a
-    ''' WebSites root element for SetPrivateLink.
+    ''' WebSites root element for SetLink.
     ''' </summary>
     Dim sPublicFile As String = "C:\Inetpub\home\WebSites.xml"
     Dim sPrivateFile As String = "C:\Inetpub\remote\WebSites.xml"
@@ -77,9 +76,9 @@ Public Class SettingsTabUserControl
         ' which writes the IIS AuthFlags and this same file back. Setting False from the unchecked
         ' default raises nothing.
         If authNode.Attributes.Item(0).Value = "Windows" Then
-            chkBypassWHS.Checked = "True"
+            chkBypassWHS.Checked = True
         Else
-            chkBypassWHS.Checked = "False"
+            chkBypassWHS.Checked = False
         End If
 
         'Read User vs Admin vs Public
@@ -178,7 +177,7 @@ Public Class SettingsTabUserControl
 
     ''' <summary>
     ''' Public lists P80 in both the home and the remote link lists. RemovePrevLink runs first
-    ''' because SetPrivateLink always appends and would otherwise leave duplicate links.
+    ''' because SetLink always appends and would otherwise leave duplicate links.
     ''' </summary>
     Private Sub btnPublic_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles btnPublic.CheckedChanged
         If btnPublic.Checked Then
@@ -189,14 +188,14 @@ Public Class SettingsTabUserControl
 
             'Put public link in /home/webpages config file
             'for everyone to access
-            SetPrivateLink("Public")
+            SetLink("Public")
 
             'Put private link in /remote/webpages config file
             'for admins to access
-            SetPrivateLink("Private")
+            SetLink("Private")
             UpdateWebConfig("Public")
-            lblPublic.Visible = "True"
-            lblWHSUsers.Visible = "False"
+            lblPublic.Visible = True
+            lblWHSUsers.Visible = False
 
             lstGranted.Visible = False
             lstNoAccess.Visible = False
@@ -209,14 +208,14 @@ Public Class SettingsTabUserControl
     Private Sub btnPrivate_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles btnPrivate.CheckedChanged
         If btnPrivate.Checked Then
             RemovePrevLink()
-            SetPrivateLink("Private")
+            SetLink("Private")
             lstNoAccess.Visible = True
             lstGranted.Visible = True
             lstNoAccess.Enabled = True
             lstGranted.Enabled = True
             UpdateWebConfig("Private")
-            lblPublic.Visible = "False"
-            lblWHSUsers.Visible = "False"
+            lblPublic.Visible = False
+            lblWHSUsers.Visible = False
             lblGranted.Visible = True
             lblNoAccess.Visible = True
             hlpLink.Visible = True
@@ -227,13 +226,13 @@ Public Class SettingsTabUserControl
         If btnWHSUsers.Checked Then
 
             RemovePrevLink()
-            SetPrivateLink("Private")
+            SetLink("Private")
 
             lstNoAccess.Visible = False
             lstGranted.Visible = False
             UpdateWebConfig("WHSUsers")
-            lblPublic.Visible = "False"
-            lblWHSUsers.Visible = "True"
+            lblPublic.Visible = False
+            lblWHSUsers.Visible = True
             lblGranted.Visible = False
             lblNoAccess.Visible = False
             hlpLink.Visible = False
@@ -285,7 +284,7 @@ Public Class SettingsTabUserControl
     ''' sType "Public" writes to the home list and any other value writes to the remote list. The
     ''' entry is appended without checking for an existing one.
     ''' </summary>
-    Private Sub SetPrivateLink(ByVal sType As String)
+    Private Sub SetLink(ByVal sType As String)
         'Add the web site icon and link to the webpage on
         '<WebSite name="P80" uri="/P80" imageUrl="/home/images/P80.ico" absolute="False" />
 
@@ -414,8 +413,8 @@ Public Class SettingsTabUserControl
         Dim localizedRemoteDesktops As String
         ' S-1-5-32-555 is the well-known SID of the built-in Remote Desktop Users group.
         ' Translating it gives the group name in the system's language.
-        Dim ntactnt = New SecurityIdentifier("S-1-5-32-555")
-        localizedRemoteDesktops = ntactnt.Translate(GetType(NTAccount)).ToString()
+        Dim remoteDesktopSid = New SecurityIdentifier("S-1-5-32-555")
+        localizedRemoteDesktops = remoteDesktopSid.Translate(GetType(NTAccount)).ToString()
         ' This strips the domain part, so "BUILTIN\Remote Desktop Users" becomes "Remote Desktop
         ' Users". With no backslash, IndexOf returns -1 and the whole name is kept.
         Dim RemoteDesktopUsers As String = localizedRemoteDesktops.Substring(localizedRemoteDesktops.IndexOf("\"c) + 1)
@@ -471,18 +470,15 @@ Public Class SettingsTabUserControl
         ' Update the config file
 
         Dim appConfigElement As XmlNode
-        Dim appSettings As String = GetPFDir() & "\p80\web.config"
-        Dim configSec As Integer = 0
         Dim appConfigDoc As XmlDocument
         appConfigDoc = New XmlDocument
-        appConfigDoc.Load(appSettings)
+        appConfigDoc.Load(sConfigFile)
         appConfigElement = appConfigDoc.SelectSingleNode("//configuration/system.web/authorization")
         appConfigElement.InnerXml = ""
         'everyone Public
         'members Private 
         'WHS Users LAN Only
-        appConfigDoc.Save(appSettings)
-        configSec = 0
+        appConfigDoc.Save(sConfigFile)
 
         'for public it will always be <configuration><system.web><authorization><allow users="*"/>
 
@@ -501,7 +497,7 @@ Public Class SettingsTabUserControl
         '</authorization>
 
         Dim authorizationNode As XmlNode
-        Dim authorizationAllowWHSUsers As XmlNode
+        Dim authorizationRuleNode As XmlNode
         Dim authorizationAllowWHSName As XmlAttribute
         Dim authorizationAllowWHSConfigUsers As XmlAttribute
         Dim authorizationDenyInternetConfigUsers As XmlAttribute
@@ -516,47 +512,46 @@ Public Class SettingsTabUserControl
                 appConfigElement.AppendChild(authorizationNode)
 
             Case "WHSUsers"
-                authorizationAllowWHSUsers = appConfigDoc.CreateNode(XmlNodeType.Element, "deny", "")
+                authorizationRuleNode = appConfigDoc.CreateNode(XmlNodeType.Element, "deny", "")
                 authorizationNode = appConfigDoc.CreateNode(XmlNodeType.Element, "allow", "")
                 authorizationDenyInternetConfigUsers = appConfigDoc.CreateAttribute("users")
                 authorizationAllowWHSConfigUsers = appConfigDoc.CreateAttribute("users")
                 authorizationDenyInternetConfigUsers.Value = "?" 'deny Anonymous
                 authorizationAllowWHSConfigUsers.Value = "*" 'allow Logged On Users
-                authorizationAllowWHSUsers.Attributes.Append(authorizationDenyInternetConfigUsers)
+                authorizationRuleNode.Attributes.Append(authorizationDenyInternetConfigUsers)
                 authorizationNode.Attributes.Append(authorizationAllowWHSConfigUsers)
                 ' This writes deny ? then allow *, so any signed-in user passes and anonymous
                 ' visitors are refused.
-                appConfigElement.AppendChild(authorizationAllowWHSUsers)
+                appConfigElement.AppendChild(authorizationRuleNode)
                 appConfigElement.AppendChild(authorizationNode)
 
             Case "Private"
-                Dim AuthAllowUsers As XmlNode
-                Dim AuthAllowName As XmlAttribute
-                Dim AuthAllowWhsConfig As XmlAttribute
-                Dim AuthAllowP80Config As XmlAttribute
+                Dim AuthDenyAnonymous As XmlNode
+                Dim AuthDenyAnonymousName As XmlAttribute
+                Dim AuthDenyAllName As XmlAttribute
+                Dim AuthAllowP80Role As XmlAttribute
 
-                AuthAllowUsers = appConfigDoc.CreateNode(XmlNodeType.Element, "deny", "")
+                AuthDenyAnonymous = appConfigDoc.CreateNode(XmlNodeType.Element, "deny", "")
                 authorizationNode = appConfigDoc.CreateNode(XmlNodeType.Element, "deny", "")
-                authorizationAllowWHSUsers = appConfigDoc.CreateNode(XmlNodeType.Element, "allow", "")
-                AuthAllowName = appConfigDoc.CreateAttribute("users")
-                AuthAllowWhsConfig = appConfigDoc.CreateAttribute("users")
-                AuthAllowP80Config = appConfigDoc.CreateAttribute("roles")
-                AuthAllowName.Value = "?" 'deny Anonymous
-                AuthAllowWhsConfig.Value = "*" 'deny all other users
-                AuthAllowP80Config.Value = "P80" 'Allow users in P80 security group
-                AuthAllowUsers.Attributes.Append(AuthAllowName)
-                authorizationNode.Attributes.Append(AuthAllowWhsConfig)
-                authorizationAllowWHSUsers.Attributes.Append(AuthAllowP80Config)
+                authorizationRuleNode = appConfigDoc.CreateNode(XmlNodeType.Element, "allow", "")
+                AuthDenyAnonymousName = appConfigDoc.CreateAttribute("users")
+                AuthDenyAllName = appConfigDoc.CreateAttribute("users")
+                AuthAllowP80Role = appConfigDoc.CreateAttribute("roles")
+                AuthDenyAnonymousName.Value = "?" 'deny Anonymous
+                AuthDenyAllName.Value = "*" 'deny all other users
+                AuthAllowP80Role.Value = "P80" 'Allow users in P80 security group
+                AuthDenyAnonymous.Attributes.Append(AuthDenyAnonymousName)
+                authorizationNode.Attributes.Append(AuthDenyAllName)
+                authorizationRuleNode.Attributes.Append(AuthAllowP80Role)
                 ' ASP.NET checks these rules top down and stops at the first match, so allow P80
-                ' must come before deny *. Whatever the variable names say, the written order is
-                ' deny ?, allow P80, deny *.
-                appConfigElement.AppendChild(AuthAllowUsers)
-                appConfigElement.AppendChild(authorizationAllowWHSUsers)
+                ' must come before deny *: the written order is deny ?, allow P80, deny *.
+                appConfigElement.AppendChild(AuthDenyAnonymous)
+                appConfigElement.AppendChild(authorizationRuleNode)
                 appConfigElement.AppendChild(authorizationNode)
 
         End Select
 
-        appConfigDoc.Save(appSettings)
+        appConfigDoc.Save(sConfigFile)
     End Sub
 
     Private Sub CreateP80Group()
@@ -567,9 +562,9 @@ Public Class SettingsTabUserControl
 
             Dim pcDir As New DirectoryServices.DirectoryEntry("WinNT://" & Environment.MachineName & ",computer")
 
-            Dim user As DirectoryEntry = pcDir.Children.Add("P80", "group")
-            user.Invoke("Put", New Object() {"Description", "P80 Security Group used for access to the P80 Add-In for WHS"})
-            user.CommitChanges()
+            Dim group As DirectoryEntry = pcDir.Children.Add("P80", "group")
+            group.Invoke("Put", New Object() {"Description", "P80 Security Group used for access to the P80 Add-In for WHS"})
+            group.CommitChanges()
 
         Catch ex As Exception
 
@@ -581,17 +576,16 @@ Public Class SettingsTabUserControl
     ''' authentication mode is switched to match, Windows or Forms.
     ''' </summary>
     Private Sub chkBypassWHS_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkBypassWHS.CheckedChanged
-        Dim sAppPoolName As String = "IIS://localhost/W3SVC/1/Root/P80"
-        Dim oAppPool As New DirectoryServices.DirectoryEntry(sAppPoolName)
-        Dim AuthFlags As System.DirectoryServices.PropertyValueCollection = oAppPool.Properties("AuthFlags")
+        Dim sSitePath As String = "IIS://localhost/W3SVC/1/Root/P80"
+        Dim oSite As New DirectoryServices.DirectoryEntry(sSitePath)
+        Dim AuthFlags As System.DirectoryServices.PropertyValueCollection = oSite.Properties("AuthFlags")
 
-        ' The Boolean is compared with the string "True" through VB conversion.
-        If chkBypassWHS.Checked = "True" Then
+        If chkBypassWHS.Checked Then
             AuthFlags.Value = 4
         Else
             AuthFlags.Value = 1
         End If
-        oAppPool.CommitChanges()
+        oSite.CommitChanges()
 
         Dim appConfigDoc As New XmlDocument
         Dim appConfigElement As XmlNode
@@ -599,7 +593,7 @@ Public Class SettingsTabUserControl
         appConfigDoc.Load(sConfigFile)
 
         appConfigElement = appConfigDoc.SelectSingleNode("//configuration/system.web/authentication")
-        If chkBypassWHS.Checked = "True" Then
+        If chkBypassWHS.Checked Then
             appConfigElement.Attributes.Item(0).Value = "Windows"
         Else
             appConfigElement.Attributes.Item(0).Value = "Forms"
