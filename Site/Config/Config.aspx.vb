@@ -49,10 +49,7 @@ Public Class Config
         ' Get Values to save to Config
 
         If Not Integer.TryParse(txtRate.Text, Rate) Then
-            Rate = "30"
-        Else
-            ' The text is converted to Integer, so "45" is saved as 45.
-            Rate = txtRate.Text
+            Rate = 30
         End If
 
         'Create string for writing to config file
@@ -108,9 +105,9 @@ Public Class Config
         ' value. On a postback the lstTorrent change handler runs after Load and overrides it with
         ' the unsaved choice.
         If Session("Torrent") = "Enabled" Then
-            pnlTorrentLocation.Visible = "True"
+            pnlTorrentLocation.Visible = True
         Else
-            pnlTorrentLocation.Visible = "False"
+            pnlTorrentLocation.Visible = False
         End If
     End Sub
 
@@ -138,12 +135,10 @@ Public Class Config
 #End Region
 
     Protected Sub lstLanguage_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
-        Dim i, sLocale As String
-        i = lstLanguage.SelectedValue.ToString
-        sLocale = ""
+        Dim sLocale As String = ""
 
         ' Only these four values map to a locale.
-        Select Case lstLanguage.SelectedValue.ToString
+        Select Case lstLanguage.SelectedValue
             Case "English" : sLocale = "en-US"
             Case "French" : sLocale = "fr-FR"
             Case "German" : sLocale = "de-DE"
@@ -152,9 +147,9 @@ Public Class Config
 
         ' This is kept in the session because the thread culture set below lasts only for this
         ' request, which the redirect ends.
-        Session("Language") = lstLanguage.SelectedValue.ToString
+        Session("Language") = lstLanguage.SelectedValue
 
-        System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(sLocale.ToString)
+        System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(sLocale)
         System.Threading.Thread.CurrentThread.CurrentUICulture = System.Threading.Thread.CurrentThread.CurrentCulture
         ' Redirecting to the same path starts a fresh GET, so IsPostBack is false and the controls
         ' refill from the session in the new language.

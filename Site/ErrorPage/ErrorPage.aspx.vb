@@ -30,12 +30,12 @@ Partial Class ErrorPage
 
     Protected Sub btnPurgeErrors_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPurgeErrors.Click
         'ask if the user is sure.
-        pnlConfirm.Visible = "true"
+        pnlConfirm.Visible = True
     End Sub
 
     Protected Sub btnNO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNO.Click
         'If the user selects NO then hide the panel.
-        pnlConfirm.Visible = "false"
+        pnlConfirm.Visible = False
     End Sub
 
     Protected Sub btnYes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnYes.Click

@@ -20,8 +20,8 @@ Public Class global_asax
         Dim objFatalErr As Exception = System.Web.HttpContext.Current.Server.GetLastError().GetBaseException
         Dim strBody As String
         strBody = String.Empty
-        strBody &= objFatalErr.Message.ToString
-        strBody &= vbCrLf & "StackTrace: " & objFatalErr.StackTrace.ToString
+        strBody &= objFatalErr.Message
+        strBody &= vbCrLf & "StackTrace: " & objFatalErr.StackTrace
         ErrHandler.WriteError(strBody)
     End Sub
     Public Sub Session_Start(ByVal sender As Object, ByVal e As EventArgs)

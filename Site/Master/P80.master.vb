@@ -6,9 +6,9 @@ Partial Public Class P80
     Inherits System.Web.UI.MasterPage
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim sPFDir As String = GetPFDir() & "\P80\web.config"
+        Dim sConfigFile As String = GetPFDir() & "\P80\web.config"
         Dim xDoc As Xml.XmlDocument = New Xml.XmlDocument()
-        xDoc.Load(sPFDir)
+        xDoc.Load(sConfigFile)
         ' The redirect check runs only when an authorization rule names users "P80" in the
         ' installed web.config.
         For Each xNode As Xml.XmlNode In xDoc.SelectSingleNode("//configuration/system.web/authorization")

@@ -9,7 +9,6 @@ Partial Class Services
     Dim sServices As String
     Protected sPrevDeletedService As String
     Dim Tools As New cTools
-    Private lService As Label
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Mono binds a ListView only once a request: on a postback the watched list comes back
         ' from view state, and a change binds it anew.
@@ -56,25 +55,25 @@ Partial Class Services
 
         Dim FileColl As System.Web.HttpFileCollection
         Dim FileObj As System.Web.HttpPostedFile
-        Dim impath As String = Nothing
-        Dim CoutImages As Integer
+        Dim sNewService As String = Nothing
+        Dim iImage As Integer
 
         FileColl = Request.Files
-        For CoutImages = 0 To FileColl.Count - 1
-            FileObj = FileColl.Item(CoutImages)
+        For iImage = 0 To FileColl.Count - 1
+            FileObj = FileColl.Item(iImage)
             If (FileObj.ContentLength > 0) AndAlso Not IsImageFileName(System.IO.Path.GetFileName(FileObj.FileName)) Then
                 Exit Sub
             End If
-        Next CoutImages
+        Next iImage
 
-        impath = txtServiceName.Text & "," & FileRunningImage.FileName & "," & FileStoppedImage.FileName & "|"
-        ListWatchedServices("Write", impath)
-        For CoutImages = 0 To FileColl.Count - 1
-            FileObj = FileColl.Item(CoutImages)
+        sNewService = txtServiceName.Text & "," & FileRunningImage.FileName & "," & FileStoppedImage.FileName & "|"
+        ListWatchedServices("Write", sNewService)
+        For iImage = 0 To FileColl.Count - 1
+            FileObj = FileColl.Item(iImage)
             If (FileObj.ContentLength > 0) Then
                 FileObj.SaveAs(Server.MapPath("Images\Services") & "\" & System.IO.Path.GetFileName(FileObj.FileName))
             End If
-        Next CoutImages
+        Next iImage
         divAddService.Visible = False
         txtServiceName.Text = ""
 
@@ -92,7 +91,7 @@ Partial Class Services
     End Function
 
     Protected Sub lvServicesAdded_ItemCommand(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.ListViewCommandEventArgs) Handles lvServicesAdded.ItemCommand
-        lService = DirectCast(e.Item.FindControl("lblServiceWatched"), Label)
+        Dim lService As Label = DirectCast(e.Item.FindControl("lblServiceWatched"), Label)
         ViewState("lService") = lService.Text
         pnlConfirm.Visible = True
     End Sub
@@ -118,7 +117,7 @@ Partial Class Services
     End Sub
 
     Protected Sub btnNO_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnNO.Click
-        pnlConfirm.Visible = "false"
+        pnlConfirm.Visible = False
     End Sub
 
     Protected Sub btnYes_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnYes.Click

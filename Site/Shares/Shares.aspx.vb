@@ -4,7 +4,7 @@ Imports Microsoft.HomeServer.SDK.Interop.v1
 Imports System.Web.UI.WebControls
 Imports System.IO
 
-Partial Public Class [Shares]
+Partial Public Class Shares
     Inherits System.Web.UI.Page
     Implements System.Web.SessionState.IRequiresSessionState
 
@@ -14,9 +14,9 @@ Partial Public Class [Shares]
             ' An unset session value does not equal "True", so sizes stay off until the checkbox
             ' is ticked.
             If Session("SharedSize") = "True" Then
-                chkSharedSize.Checked = "True"
+                chkSharedSize.Checked = True
             Else
-                chkSharedSize.Checked = "False"
+                chkSharedSize.Checked = False
             End If
             LoadShares()
             LoadShareConnections()
@@ -37,15 +37,15 @@ Partial Public Class [Shares]
 
         For Each shareInfo In shareList
             With shareInfo
-                Dim auserbox As WHSShareInfo
+                Dim shareItem As WHSShareInfo
                 If Session("SharedSize") = "True" Then
 
-                    auserbox = New WHSShareInfo(.Description, CStr(.IsDuplicated), .Name, .Path, CStr(.MediaConnectEnabled), cToolset.GetDirSize(.Path), .GUID)
+                    shareItem = New WHSShareInfo(.Description, CStr(.IsDuplicated), .Name, .Path, CStr(.MediaConnectEnabled), cToolset.GetDirSize(.Path), .GUID)
 
                 Else
-                    auserbox = New WHSShareInfo(.Description, CStr(.IsDuplicated), .Name, .Path, CStr(.MediaConnectEnabled), "N/A", .GUID)
+                    shareItem = New WHSShareInfo(.Description, CStr(.IsDuplicated), .Name, .Path, CStr(.MediaConnectEnabled), "N/A", .GUID)
                 End If
-                shares(i) = auserbox
+                shares(i) = shareItem
             End With
             i += 1
         Next
@@ -75,7 +75,7 @@ Partial Public Class [Shares]
 
     Protected Sub chkSharedSize_CheckedChanged(sender As Object, e As System.EventArgs) Handles chkSharedSize.CheckedChanged
         Dim cToolset As New cTools
-        If chkSharedSize.Checked = "True" Then
+        If chkSharedSize.Checked Then
             Dim bUrl As String
             Session("SharedSize") = "True"
             cToolset.WriteOutSessions()

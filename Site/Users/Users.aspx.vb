@@ -37,7 +37,7 @@ Public Class Users
 
     Protected Sub btnYes_Click(sender As Object, e As System.EventArgs) Handles btnYes.Click
         pnlConfirm.Visible = False
-        UserUtils.SetUserState(hdnLogonName.Value.ToString(), CBool(hdnEnabled.Value.ToString()))
+        UserUtils.SetUserState(hdnLogonName.Value, CBool(hdnEnabled.Value))
         Page.Response.Redirect(Page.Request.Url.ToString(), True)
     End Sub
 
@@ -45,18 +45,18 @@ Public Class Users
         Dim LogonName As HiddenField = CType(e.Item.FindControl("hdnLogonName"), HiddenField)
         Dim Enabled As HiddenField = CType(e.Item.FindControl("hdnEnabled"), HiddenField)
         If Enabled.Value = "Yes" Then
-            lblMessage.Text = GetLocalResourceObject("DisableAccount.Text").ToString() & LogonName.Value.ToString()
+            lblMessage.Text = GetLocalResourceObject("DisableAccount.Text").ToString() & LogonName.Value
         Else
-            lblMessage.Text = GetLocalResourceObject("EnableAccount.Text").ToString() & LogonName.Value.ToString()
+            lblMessage.Text = GetLocalResourceObject("EnableAccount.Text").ToString() & LogonName.Value
         End If
 
-        If Enabled.Value.ToString = "No" Then
+        If Enabled.Value = "No" Then
             hdnEnabled.Value = "True"
         Else
             hdnEnabled.Value = "False"
         End If
 
-        hdnLogonName.Value = LogonName.Value.ToString
+        hdnLogonName.Value = LogonName.Value
         pnlConfirm.Visible = True
     End Sub
 
