@@ -12,262 +12,215 @@ Namespace ASP
 
         <DebuggerNonUserCode>
         Private Function __BuildControlLocalize50() As Localize
-            Dim result As Localize
             Dim ctrl As Localize = New Localize()
             Localize50 = ctrl
             ctrl.ID = "Localize50"
             ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("CBElapsedTime.Text"), CultureInfo.CurrentCulture)
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControllblCBElapsedTime() As Label
-            Dim result As Label
             Dim ctrl As Label = New Label()
             lblCBElapsedTime = ctrl
             ctrl.ApplyStyleSheetSkin(Me)
             ctrl.ID = "lblCBElapsedTime"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControlLocalize51() As Localize
-            Dim result As Localize
             Dim ctrl As Localize = New Localize()
             Localize51 = ctrl
             ctrl.ID = "Localize51"
             ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("CBFilesPurged.Text"), CultureInfo.CurrentCulture)
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControllblCBDeletedFileCount() As Label
-            Dim result As Label
             Dim ctrl As Label = New Label()
             lblCBDeletedFileCount = ctrl
             ctrl.ApplyStyleSheetSkin(Me)
             ctrl.ID = "lblCBDeletedFileCount"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControlLocalize52() As Localize
-            Dim result As Localize
             Dim ctrl As Localize = New Localize()
             Localize52 = ctrl
             ctrl.ID = "Localize52"
             ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("CBFilesSkipped.Text"), CultureInfo.CurrentCulture)
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControllblCBExistingFilesSkipCount() As Label
-            Dim result As Label
             Dim ctrl As Label = New Label()
             lblCBExistingFilesSkipCount = ctrl
             ctrl.ApplyStyleSheetSkin(Me)
             ctrl.ID = "lblCBExistingFilesSkipCount"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControlLocalize53() As Localize
-            Dim result As Localize
             Dim ctrl As Localize = New Localize()
             Localize53 = ctrl
             ctrl.ID = "Localize53"
             ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("CBFailedFiles.Text"), CultureInfo.CurrentCulture)
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControllblCBFailedFileCount() As Label
-            Dim result As Label
             Dim ctrl As Label = New Label()
             lblCBFailedFileCount = ctrl
             ctrl.ApplyStyleSheetSkin(Me)
             ctrl.ID = "lblCBFailedFileCount"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControlLocalize54() As Localize
-            Dim result As Localize
             Dim ctrl As Localize = New Localize()
             Localize54 = ctrl
             ctrl.ID = "Localize54"
             ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("CBFilesProgress.Text"), CultureInfo.CurrentCulture)
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControllblCBFilesInProgress() As Label
-            Dim result As Label
             Dim ctrl As Label = New Label()
             lblCBFilesInProgress = ctrl
             ctrl.ApplyStyleSheetSkin(Me)
             ctrl.ID = "lblCBFilesInProgress"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControlLocalize55() As Localize
-            Dim result As Localize
             Dim ctrl As Localize = New Localize()
             Localize55 = ctrl
             ctrl.ID = "Localize55"
             ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("CBLastUploaded.Text"), CultureInfo.CurrentCulture)
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControllblCBLastFile() As Label
-            Dim result As Label
             Dim ctrl As Label = New Label()
             lblCBLastFile = ctrl
             ctrl.ApplyStyleSheetSkin(Me)
             ctrl.ID = "lblCBLastFile"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControlLocalize56() As Localize
-            Dim result As Localize
             Dim ctrl As Localize = New Localize()
             Localize56 = ctrl
             ctrl.ID = "Localize56"
             ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("CBLastRun.Text"), CultureInfo.CurrentCulture)
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControllblCBLastRunTime() As Label
-            Dim result As Label
             Dim ctrl As Label = New Label()
             lblCBLastRunTime = ctrl
             ctrl.ApplyStyleSheetSkin(Me)
             ctrl.ID = "lblCBLastRunTime"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControlLocalize57() As Localize
-            Dim result As Localize
             Dim ctrl As Localize = New Localize()
             Localize57 = ctrl
             ctrl.ID = "Localize57"
             ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("CBPlanProgress.Text"), CultureInfo.CurrentCulture)
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControllblCBProgress() As Label
-            Dim result As Label
             Dim ctrl As Label = New Label()
             lblCBProgress = ctrl
             ctrl.ApplyStyleSheetSkin(Me)
             ctrl.ID = "lblCBProgress"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControlLocalize58() As Localize
-            Dim result As Localize
             Dim ctrl As Localize = New Localize()
             Localize58 = ctrl
             ctrl.ID = "Localize58"
             ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("CBTotalFilesforUpload.Text"), CultureInfo.CurrentCulture)
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControllblCBTotalFileCount() As Label
-            Dim result As Label
             Dim ctrl As Label = New Label()
             lblCBTotalFileCount = ctrl
             ctrl.ApplyStyleSheetSkin(Me)
             ctrl.ID = "lblCBTotalFileCount"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControlLocalize59() As Localize
-            Dim result As Localize
             Dim ctrl As Localize = New Localize()
             Localize59 = ctrl
             ctrl.ID = "Localize59"
             ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("CBMustPurge.Text"), CultureInfo.CurrentCulture)
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControllblCBTotalFilesToDeleteCount() As Label
-            Dim result As Label
             Dim ctrl As Label = New Label()
             lblCBTotalFilesToDeleteCount = ctrl
             ctrl.ApplyStyleSheetSkin(Me)
             ctrl.ID = "lblCBTotalFilesToDeleteCount"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControlLocalize60() As Localize
-            Dim result As Localize
             Dim ctrl As Localize = New Localize()
             Localize60 = ctrl
             ctrl.ID = "Localize60"
             ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("CBNumberofFiles.Text"), CultureInfo.CurrentCulture)
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControllblCBUploadedFileCount() As Label
-            Dim result As Label
             Dim ctrl As Label = New Label()
             lblCBUploadedFileCount = ctrl
             ctrl.ApplyStyleSheetSkin(Me)
             ctrl.ID = "lblCBUploadedFileCount"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControlbtnCBHideDetails() As Button
-            Dim result As Button
             Dim ctrl As Button = New Button()
             btnCBHideDetails = ctrl
             ctrl.ApplyStyleSheetSkin(Me)
             ctrl.ID = "btnCBHideDetails"
             ctrl.CssClass = "button"
             ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("CBHideDetails.Text"), CultureInfo.CurrentCulture)
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControlpnlCloudberryDetails() As Panel
-            Dim result As Panel
             Dim ctrl As Panel = New Panel()
             pnlCloudberryDetails = ctrl
             ctrl.ApplyStyleSheetSkin(Me)
@@ -397,13 +350,11 @@ Namespace ASP
             btnHide = __BuildControlbtnCBHideDetails()
             parser.AddParsedSubObject(btnHide)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                    </div>" & vbCrLf & "                "))
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControlpnlCloudberryPlans() As Panel
-            Dim result As Panel
             Dim ctrl As Panel = New Panel()
             pnlCloudberryPlans = ctrl
             ctrl.ApplyStyleSheetSkin(Me)
@@ -435,13 +386,11 @@ Namespace ASP
             detailsPanel = __BuildControlpnlCloudberryDetails()
             parser.AddParsedSubObject(detailsPanel)
             parser.AddParsedSubObject(New LiteralControl("         " & vbCrLf & "            "))
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControlpnlCloudberry() As Panel
-            Dim result As Panel
             Dim ctrl As Panel = New Panel()
             pnlCloudberry = ctrl
             ctrl.TemplateControl = Me
@@ -470,25 +419,21 @@ Namespace ASP
             plansPanel = __BuildControlpnlCloudberryPlans()
             parser.AddParsedSubObject(plansPanel)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "        </div>" & vbCrLf & "                    <div class=""clear""></div>" & vbCrLf & "    "))
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControlLocalize23() As Localize
-            Dim result As Localize
             Dim ctrl As Localize = New Localize()
             Localize23 = ctrl
             ctrl.TemplateControl = Me
             ctrl.ID = "Localize23"
             ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("WHSComputersHeader.Text"), CultureInfo.CurrentCulture)
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControlASoftText() As HtmlAnchor
-            Dim result As HtmlAnchor
             Dim ctrl As HtmlAnchor = New HtmlAnchor()
             ASoftText = ctrl
             ctrl.TemplateControl = Me
@@ -498,18 +443,15 @@ Namespace ASP
             CType(ctrl, IAttributeAccessor).SetAttribute("class", "TelrarenLink")
             Dim parser As IParserAccessor = ctrl
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                Computer Services Powerd By <img src=""images/autoexit/Telraren_logo_tableheader.png"" alt=""TelraRen""  />" & vbCrLf & "            "))
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control36() As PlaceHolder
-            Dim result As PlaceHolder
             Dim ctrl As PlaceHolder = New PlaceHolder()
             ctrl.TemplateControl = Me
             ctrl.ID = "itemplaceholder"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode>
@@ -524,14 +466,12 @@ Namespace ASP
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control38() As Image
-            Dim result As Image
             Dim ctrl As Image = New Image()
             ctrl.TemplateControl = Me
             ctrl.ApplyStyleSheetSkin(Me)
             ctrl.ID = "imgOnline"
             AddHandler ctrl.DataBinding, AddressOf __DataBinding__control38
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         Public Sub __DataBinding__control38(sender As Object, e As EventArgs)
@@ -543,14 +483,12 @@ Namespace ASP
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control39() As DataBoundLiteralControl
-            Dim result As DataBoundLiteralControl
             Dim ctrl As DataBoundLiteralControl = New DataBoundLiteralControl(2, 1)
             ctrl.TemplateControl = Me
             ctrl.SetStaticString(0, "</div>" & vbCrLf & "                <div class=""ComputerAutoExitContent"">" & vbCrLf & "                    <div class=""ComputerAutoExitName""><b class=""")
             ctrl.SetStaticString(1, """>Name:</b> ")
             AddHandler ctrl.DataBinding, AddressOf __DataBind__control39
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         Public Sub __DataBind__control39(sender As Object, e As EventArgs)
@@ -562,11 +500,9 @@ Namespace ASP
 
         <DebuggerNonUserCode>
         Private Function __BuildControl__control41() As DataBoundLiteralControl
-            Dim result As DataBoundLiteralControl
             Dim ctrl As DataBoundLiteralControl = New DataBoundLiteralControl(1, 1)
             AddHandler ctrl.DataBinding, AddressOf __DataBind__control41
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         Public Sub __DataBind__control41(sender As Object, e As EventArgs)

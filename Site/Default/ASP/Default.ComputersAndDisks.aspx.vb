@@ -15,19 +15,16 @@ Partial Public Class default_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control76() As Label
-        Dim result As Label
         Dim ctrl As Label = New Label()
         ctrl.ApplyStyleSheetSkin(Me)
         ctrl.Text = "Wake up Computer via Wake On LAN"
         ctrl.ID = "lblWOL"
         ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("WakeComputerWOL.Text"), CultureInfo.CurrentCulture)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control74() As LinkButton
-        Dim result As LinkButton
         Dim ctrl As LinkButton = New LinkButton()
         ctrl.TemplateControl = Me
         ctrl.ApplyStyleSheetSkin(Me)
@@ -41,8 +38,7 @@ Partial Public Class default_aspx
         parser.AddParsedSubObject(hidden)
         caption = __BuildControl__control76()
         parser.AddParsedSubObject(caption)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
@@ -123,13 +119,11 @@ Partial Public Class default_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control78() As Localize
-        Dim result As Localize
         Dim ctrl As Localize = New Localize()
         ctrl.TemplateControl = Me
         ctrl.ID = "Localize24"
         ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("NoComputersConnected.Text"), CultureInfo.CurrentCulture)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
@@ -144,7 +138,6 @@ Partial Public Class default_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControllvComputers() As ListView
-        Dim result As ListView
         Dim ctrl As ListView = New ListView()
         lvComputers = ctrl
         ctrl.TemplateControl = Me
@@ -153,30 +146,25 @@ Partial Public Class default_aspx
         ctrl.ItemTemplate = New CompiledBindableTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control37), Nothing)
         ctrl.EmptyDataTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control77))
         ctrl.ID = "lvComputers"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlLocalize32() As Localize
-        Dim result As Localize
         Dim ctrl As Localize = New Localize()
         Localize32 = ctrl
         ctrl.TemplateControl = Me
         ctrl.ID = "Localize32"
         ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("ManagedDisksHeader.Text"), CultureInfo.CurrentCulture)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control80() As PlaceHolder
-        Dim result As PlaceHolder
         Dim ctrl As PlaceHolder = New PlaceHolder()
         ctrl.TemplateControl = Me
         ctrl.ID = "itemplaceholder"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
@@ -191,14 +179,12 @@ Partial Public Class default_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control82() As DataBoundLiteralControl
-        Dim result As DataBoundLiteralControl
         Dim ctrl As DataBoundLiteralControl = New DataBoundLiteralControl(2, 1)
         ctrl.TemplateControl = Me
         ctrl.SetStaticString(0, vbCrLf & "        <div class='")
         ctrl.SetStaticString(1, "'>        " & vbCrLf & "            <div class=""HDImage"">")
         AddHandler ctrl.DataBinding, AddressOf __DataBind__control82
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     Public Sub __DataBind__control82(ByVal sender As Object, ByVal e As EventArgs)
@@ -210,14 +196,12 @@ Partial Public Class default_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control83() As Image
-        Dim result As Image
         Dim ctrl As Image = New Image()
         ctrl.TemplateControl = Me
         ctrl.ApplyStyleSheetSkin(Me)
         ctrl.ID = "imgOnline"
         AddHandler ctrl.DataBinding, AddressOf __DataBinding__control83
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     Public Sub __DataBinding__control83(ByVal sender As Object, ByVal e As EventArgs)
@@ -229,22 +213,18 @@ Partial Public Class default_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control85() As Localize
-        Dim result As Localize
         Dim ctrl As Localize = New Localize()
         ctrl.ID = "Localize25"
         ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("ManagedDiskName.Text"), CultureInfo.CurrentCulture)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control86() As DataBoundLiteralControl
-        Dim result As DataBoundLiteralControl
         Dim ctrl As DataBoundLiteralControl = New DataBoundLiteralControl(1, 1)
         ctrl.SetStaticString(0, "</b> ")
         AddHandler ctrl.DataBinding, AddressOf __DataBind__control86
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     Public Sub __DataBind__control86(ByVal sender As Object, ByVal e As EventArgs)
@@ -256,7 +236,6 @@ Partial Public Class default_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control84() As Label
-        Dim result As Label
         Dim ctrl As Label = New Label()
         ctrl.TemplateControl = Me
         ctrl.ApplyStyleSheetSkin(Me)
@@ -269,30 +248,25 @@ Partial Public Class default_aspx
         parser.AddParsedSubObject(title)
         value = __BuildControl__control86()
         parser.AddParsedSubObject(value)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control88() As Localize
-        Dim result As Localize
         Dim ctrl As Localize = New Localize()
         ctrl.ID = "Localize33"
         ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("ManagedDiskStatus.Text"), CultureInfo.CurrentCulture)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control89() As DataBoundLiteralControl
-        Dim result As DataBoundLiteralControl
         Dim ctrl As DataBoundLiteralControl = New DataBoundLiteralControl(3, 2)
         ctrl.SetStaticString(0, "</b> <span class='")
         ctrl.SetStaticString(1, "'>")
         ctrl.SetStaticString(2, "</span>")
         AddHandler ctrl.DataBinding, AddressOf __DataBind__control89
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     Public Sub __DataBind__control89(ByVal sender As Object, ByVal e As EventArgs)
@@ -305,7 +279,6 @@ Partial Public Class default_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control87() As Label
-        Dim result As Label
         Dim ctrl As Label = New Label()
         ctrl.TemplateControl = Me
         ctrl.ApplyStyleSheetSkin(Me)
@@ -318,28 +291,23 @@ Partial Public Class default_aspx
         parser.AddParsedSubObject(title)
         value = __BuildControl__control89()
         parser.AddParsedSubObject(value)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control91() As Localize
-        Dim result As Localize
         Dim ctrl As Localize = New Localize()
         ctrl.ID = "Localize34"
         ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("ManagedDiskCapacity.Text"), CultureInfo.CurrentCulture)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control92() As DataBoundLiteralControl
-        Dim result As DataBoundLiteralControl
         Dim ctrl As DataBoundLiteralControl = New DataBoundLiteralControl(1, 1)
         ctrl.SetStaticString(0, " </b>")
         AddHandler ctrl.DataBinding, AddressOf __DataBind__control92
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     Public Sub __DataBind__control92(ByVal sender As Object, ByVal e As EventArgs)
@@ -351,7 +319,6 @@ Partial Public Class default_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control90() As Label
-        Dim result As Label
         Dim ctrl As Label = New Label()
         ctrl.TemplateControl = Me
         ctrl.ApplyStyleSheetSkin(Me)
@@ -364,28 +331,23 @@ Partial Public Class default_aspx
         parser.AddParsedSubObject(title)
         value = __BuildControl__control92()
         parser.AddParsedSubObject(value)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control94() As Localize
-        Dim result As Localize
         Dim ctrl As Localize = New Localize()
         ctrl.ID = "Localize36"
         ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("ManagedDiskFreeSpace.Text"), CultureInfo.CurrentCulture)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control95() As DataBoundLiteralControl
-        Dim result As DataBoundLiteralControl
         Dim ctrl As DataBoundLiteralControl = New DataBoundLiteralControl(1, 1)
         ctrl.SetStaticString(0, "</b> ")
         AddHandler ctrl.DataBinding, AddressOf __DataBind__control95
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     Public Sub __DataBind__control95(ByVal sender As Object, ByVal e As EventArgs)
@@ -397,7 +359,6 @@ Partial Public Class default_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control93() As Label
-        Dim result As Label
         Dim ctrl As Label = New Label()
         ctrl.TemplateControl = Me
         ctrl.ApplyStyleSheetSkin(Me)
@@ -410,28 +371,23 @@ Partial Public Class default_aspx
         parser.AddParsedSubObject(title)
         value = __BuildControl__control95()
         parser.AddParsedSubObject(value)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control97() As Localize
-        Dim result As Localize
         Dim ctrl As Localize = New Localize()
         ctrl.ID = "Localize37"
         ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("ManagedDiskUsedSpace.Text"), CultureInfo.CurrentCulture)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control98() As DataBoundLiteralControl
-        Dim result As DataBoundLiteralControl
         Dim ctrl As DataBoundLiteralControl = New DataBoundLiteralControl(1, 1)
         ctrl.SetStaticString(0, "</b> ")
         AddHandler ctrl.DataBinding, AddressOf __DataBind__control98
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     Public Sub __DataBind__control98(ByVal sender As Object, ByVal e As EventArgs)
@@ -443,7 +399,6 @@ Partial Public Class default_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control96() As Label
-        Dim result As Label
         Dim ctrl As Label = New Label()
         ctrl.TemplateControl = Me
         ctrl.ApplyStyleSheetSkin(Me)
@@ -456,28 +411,23 @@ Partial Public Class default_aspx
         parser.AddParsedSubObject(title)
         value = __BuildControl__control98()
         parser.AddParsedSubObject(value)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control100() As Localize
-        Dim result As Localize
         Dim ctrl As Localize = New Localize()
         ctrl.ID = "Localize35"
         ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("ManagedDiskRole.Text"), CultureInfo.CurrentCulture)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control101() As DataBoundLiteralControl
-        Dim result As DataBoundLiteralControl
         Dim ctrl As DataBoundLiteralControl = New DataBoundLiteralControl(1, 1)
         ctrl.SetStaticString(0, "</b> ")
         AddHandler ctrl.DataBinding, AddressOf __DataBind__control101
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     Public Sub __DataBind__control101(ByVal sender As Object, ByVal e As EventArgs)
@@ -489,7 +439,6 @@ Partial Public Class default_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control99() As Label
-        Dim result As Label
         Dim ctrl As Label = New Label()
         ctrl.TemplateControl = Me
         ctrl.ApplyStyleSheetSkin(Me)
@@ -502,28 +451,23 @@ Partial Public Class default_aspx
         parser.AddParsedSubObject(title)
         value = __BuildControl__control101()
         parser.AddParsedSubObject(value)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control103() As Localize
-        Dim result As Localize
         Dim ctrl As Localize = New Localize()
         ctrl.ID = "Localize38"
         ctrl.Text = Convert.ToString(Me.GetLocalResourceObject("ManagedDiskLocation.Text"), CultureInfo.CurrentCulture)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control104() As DataBoundLiteralControl
-        Dim result As DataBoundLiteralControl
         Dim ctrl As DataBoundLiteralControl = New DataBoundLiteralControl(1, 1)
         ctrl.SetStaticString(0, "</b> ")
         AddHandler ctrl.DataBinding, AddressOf __DataBind__control104
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     Public Sub __DataBind__control104(ByVal sender As Object, ByVal e As EventArgs)
@@ -535,7 +479,6 @@ Partial Public Class default_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control102() As Label
-        Dim result As Label
         Dim ctrl As Label = New Label()
         ctrl.TemplateControl = Me
         ctrl.ApplyStyleSheetSkin(Me)
@@ -548,8 +491,7 @@ Partial Public Class default_aspx
         parser.AddParsedSubObject(title)
         value = __BuildControl__control104()
         parser.AddParsedSubObject(value)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 End Class
 End Namespace

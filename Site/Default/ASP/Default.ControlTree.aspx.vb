@@ -47,7 +47,6 @@ Namespace ASP
         ''' </summary>
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control106() As Localize
-            Dim result As Localize
             Dim noDisksLocalize As New Localize()
             noDisksLocalize.TemplateControl = Me
             ' This fixed ID must stay unique within its naming container.
@@ -55,8 +54,7 @@ Namespace ASP
             ' If the resource lookup returns Nothing, Convert.ToString gives an empty string, so
             ' the message renders blank rather than failing.
             noDisksLocalize.Text = Convert.ToString(Me.GetLocalResourceObject("NOManagedDisks.Text"), CultureInfo.CurrentCulture)
-            result = noDisksLocalize
-            Return result
+            Return noDisksLocalize
         End Function
 
         <DebuggerNonUserCode()>
@@ -71,7 +69,6 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControllvGetDisks() As ListView
-            Dim result As ListView
             Dim disksList As New ListView()
             ' The field is set before the list is configured, so page code always sees this same
             ' instance through lvGetDisks.
@@ -88,8 +85,7 @@ Namespace ASP
             ' yields no rows.
             disksList.EmptyDataTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf Me.__BuildControl__control105))
             disksList.ID = "lvGetDisks"
-            result = disksList
-            Return result
+            Return disksList
         End Function
 
         <DebuggerNonUserCode()>
@@ -260,8 +256,7 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Public Overrides Function GetTypeHashCode() As Integer
-            Dim hashCode As Integer = 1407714954
-            Return hashCode
+            Return 1407714954
         End Function
 
         <DebuggerNonUserCode()>

@@ -11,7 +11,6 @@ Partial Public Class default_aspx
 
     <DebuggerNonUserCode>
     Private Function __BuildControlpnlShutdown() As Panel
-        Dim result As Panel
         Dim ctrl As New Panel()
         pnlShutdown = ctrl
         ctrl.TemplateControl = Me
@@ -45,258 +44,212 @@ Partial Public Class default_aspx
         hidden2 = __BuildControlHiddenField2()
         parser.AddParsedSubObject(hidden2)
         parser.AddParsedSubObject(New LiteralControl(" " & vbCrLf & "    "))
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControlLocalize12() As Localize
-        Dim result As Localize
         Dim ctrl As New Localize()
         Localize12 = ctrl
         ctrl.TemplateControl = Me
         ctrl.ID = "Localize12"
         ctrl.Text = Convert.ToString(GetLocalResourceObject("ManagedVolumesHeader.Text"), CultureInfo.CurrentCulture)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControlLocalize13() As Localize
-        Dim result As Localize
         Dim ctrl As New Localize()
         Localize13 = ctrl
         ctrl.TemplateControl = Me
         ctrl.ID = "Localize13"
         ctrl.Text = Convert.ToString(GetLocalResourceObject("BackupStatsHeader.Text"), CultureInfo.CurrentCulture)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControlLocalize14() As Localize
-        Dim result As Localize
         Dim ctrl As New Localize()
         Localize14 = ctrl
         ctrl.ID = "Localize14"
         ctrl.Text = Convert.ToString(GetLocalResourceObject("TotalSizeOfDrives.Text"), CultureInfo.CurrentCulture)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControllblTotalSize() As Label
-        Dim result As Label
         Dim ctrl As New Label()
         lblTotalSize = ctrl
         ctrl.ApplyStyleSheetSkin(Me)
         ctrl.ID = "lblTotalSize"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControlLocalize15() As Localize
-        Dim result As Localize
         Dim ctrl As New Localize()
         Localize15 = ctrl
         ctrl.ID = "Localize15"
         ctrl.Text = Convert.ToString(GetLocalResourceObject("TotalUsedSpace.Text"), CultureInfo.CurrentCulture)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControllblTotalUsed() As Label
-        Dim result As Label
         Dim ctrl As New Label()
         lblTotalUsed = ctrl
         ctrl.ApplyStyleSheetSkin(Me)
         ctrl.ID = "lblTotalUsed"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControllblPercentUsed() As Label
-        Dim result As Label
         Dim ctrl As New Label()
         lblPercentUsed = ctrl
         ctrl.ApplyStyleSheetSkin(Me)
         ctrl.ID = "lblPercentUsed"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControlLocalize16() As Localize
-        Dim result As Localize
         Dim ctrl As New Localize()
         Localize16 = ctrl
         ctrl.ID = "Localize16"
         ctrl.Text = Convert.ToString(GetLocalResourceObject("TotalFreeSpace.Text"), CultureInfo.CurrentCulture)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControllblTotalFree() As Label
-        Dim result As Label
         Dim ctrl As New Label()
         lblTotalFree = ctrl
         ctrl.ApplyStyleSheetSkin(Me)
         ctrl.ID = "lblTotalFree"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControllblPercentFree() As Label
-        Dim result As Label
         Dim ctrl As New Label()
         lblPercentFree = ctrl
         ctrl.ApplyStyleSheetSkin(Me)
         ctrl.ID = "lblPercentFree"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControlLocalize17() As Localize
-        Dim result As Localize
         Dim ctrl As New Localize()
         Localize17 = ctrl
         ctrl.ID = "Localize17"
         ctrl.Text = Convert.ToString(GetLocalResourceObject("SizeOfSharedFolders.Text"), CultureInfo.CurrentCulture)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControllblSharedFolderSize() As Label
-        Dim result As Label
         Dim ctrl As New Label()
         lblSharedFolderSize = ctrl
         ctrl.ApplyStyleSheetSkin(Me)
         ctrl.ID = "lblSharedFolderSize"
         DirectCast(ctrl, IAttributeAccessor).SetAttribute("class", "style12")
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControlLocalize18() As Localize
-        Dim result As Localize
         Dim ctrl As New Localize()
         Localize18 = ctrl
         ctrl.ID = "Localize18"
         ctrl.Text = Convert.ToString(GetLocalResourceObject("SizeOfDuplication.Text"), CultureInfo.CurrentCulture)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControllblFolderDupeSize() As Label
-        Dim result As Label
         Dim ctrl As New Label()
         lblFolderDupeSize = ctrl
         ctrl.ApplyStyleSheetSkin(Me)
         ctrl.ID = "lblFolderDupeSize"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControlLocalize19() As Localize
-        Dim result As Localize
         Dim ctrl As New Localize()
         Localize19 = ctrl
         ctrl.ID = "Localize19"
         ctrl.Text = Convert.ToString(GetLocalResourceObject("BackupStartsAt.Text"), CultureInfo.CurrentCulture)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControllblBackupStart() As Label
-        Dim result As Label
         Dim ctrl As New Label()
         lblBackupStart = ctrl
         ctrl.ApplyStyleSheetSkin(Me)
         ctrl.ID = "lblBackupStart"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControlLocalize20() As Localize
-        Dim result As Localize
         Dim ctrl As New Localize()
         Localize20 = ctrl
         ctrl.ID = "Localize20"
         ctrl.Text = Convert.ToString(GetLocalResourceObject("BackupsDoneBy.Text"), CultureInfo.CurrentCulture)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControllblBackupComplete() As Label
-        Dim result As Label
         Dim ctrl As New Label()
         lblBackupComplete = ctrl
         ctrl.ApplyStyleSheetSkin(Me)
         ctrl.ID = "lblBackupComplete"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControlLocalize21() As Localize
-        Dim result As Localize
         Dim ctrl As New Localize()
         Localize21 = ctrl
         ctrl.ID = "Localize21"
         ctrl.Text = Convert.ToString(GetLocalResourceObject("SizeOfBackups.Text"), CultureInfo.CurrentCulture)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControllblBackupSize() As Label
-        Dim result As Label
         Dim ctrl As New Label()
         lblBackupSize = ctrl
         ctrl.ApplyStyleSheetSkin(Me)
         ctrl.ID = "lblBackupSize"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControlLocalize39() As Localize
-        Dim result As Localize
         Dim ctrl As New Localize()
         Localize39 = ctrl
         ctrl.ID = "Localize39"
         ctrl.Text = Convert.ToString(GetLocalResourceObject("MemoryFreeOnWhs.Text"), CultureInfo.CurrentCulture)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControllblMemory() As Label
-        Dim result As Label
         Dim ctrl As New Label()
         lblMemory = ctrl
         ctrl.ApplyStyleSheetSkin(Me)
         ctrl.ID = "lblMemory"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControlpnlVolumes() As Panel
-        Dim result As Panel
         Dim ctrl As New Panel()
         pnlVolumes = ctrl
         ctrl.TemplateControl = Me
@@ -379,39 +332,33 @@ Partial Public Class default_aspx
         memoryLabel = __BuildControllblMemory()
         parser.AddParsedSubObject(memoryLabel)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "            </div>" & vbCrLf & "             <div class=""clear""></div>" & vbCrLf & "        </div>" & vbCrLf & "    "))
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControltxtTorrent() As TextBox
-        Dim result As TextBox
         Dim ctrl As New TextBox()
         txtTorrent = ctrl
         ctrl.ApplyStyleSheetSkin(Me)
         ctrl.ID = "txtTorrent"
         Dim widthUnit As New Unit(339.0R, UnitType.Pixel)
         ctrl.Width = widthUnit
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControlbtnLoadTorrent() As Button
-        Dim result As Button
         Dim ctrl As New Button()
         btnLoadTorrent = ctrl
         ctrl.ApplyStyleSheetSkin(Me)
         ctrl.ID = "btnLoadTorrent"
         ctrl.Text = "Upload"
         ctrl.CssClass = "button"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControlpnlTorrents() As Panel
-        Dim result As Panel
         Dim ctrl As New Panel()
         pnlTorrents = ctrl
         ctrl.TemplateControl = Me
@@ -427,30 +374,25 @@ Partial Public Class default_aspx
         loadButton = __BuildControlbtnLoadTorrent()
         parser.AddParsedSubObject(loadButton)
         parser.AddParsedSubObject(New LiteralControl("</span>" & vbCrLf & "    "))
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControlLocalize22() As Localize
-        Dim result As Localize
         Dim ctrl As New Localize()
         Localize22 = ctrl
         ctrl.TemplateControl = Me
         ctrl.ID = "Localize22"
         ctrl.Text = Convert.ToString(GetLocalResourceObject("ServicesHeader.Text"), CultureInfo.CurrentCulture)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControl__control4() As PlaceHolder
-        Dim result As PlaceHolder
         Dim ctrl As New PlaceHolder()
         ctrl.TemplateControl = Me
         ctrl.ID = "itemplaceholder"
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
@@ -465,14 +407,12 @@ Partial Public Class default_aspx
 
     <DebuggerNonUserCode>
     Private Function __BuildControl__control6() As WebControls.Image
-        Dim result As WebControls.Image
         Dim ctrl As New WebControls.Image()
         ctrl.TemplateControl = Me
         ctrl.ApplyStyleSheetSkin(Me)
         ctrl.ID = "imgService"
         AddHandler ctrl.DataBinding, AddressOf __DataBinding__control6
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     Public Sub __DataBinding__control6(sender As Object, e As EventArgs)
@@ -484,11 +424,9 @@ Partial Public Class default_aspx
 
     <DebuggerNonUserCode>
     Private Function __BuildControl__control8() As DataBoundLiteralControl
-        Dim result As DataBoundLiteralControl
         Dim ctrl As New DataBoundLiteralControl(1, 1)
         AddHandler ctrl.DataBinding, AddressOf __DataBind__control8
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     Public Sub __DataBind__control8(sender As Object, e As EventArgs)
@@ -500,7 +438,6 @@ Partial Public Class default_aspx
 
     <DebuggerNonUserCode>
     Private Function __BuildControl__control7() As Label
-        Dim result As Label
         Dim ctrl As New Label()
         ctrl.TemplateControl = Me
         ctrl.ApplyStyleSheetSkin(Me)
@@ -508,18 +445,15 @@ Partial Public Class default_aspx
         Dim literal As DataBoundLiteralControl = __BuildControl__control8()
         Dim parser As IParserAccessor = ctrl
         parser.AddParsedSubObject(literal)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
     Private Function __BuildControl__control10() As HiddenField
-        Dim result As HiddenField
         Dim ctrl As New HiddenField()
         ctrl.ID = "hdnServiceError"
         AddHandler ctrl.DataBinding, AddressOf __DataBinding__control10
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     Public Sub __DataBinding__control10(sender As Object, e As EventArgs)
@@ -531,15 +465,13 @@ Partial Public Class default_aspx
 
     <DebuggerNonUserCode>
     Private Function __BuildControl__control11() As Button
-        Dim result As Button
         Dim ctrl As New Button()
         ctrl.ApplyStyleSheetSkin(Me)
         ctrl.ID = "lblService"
         DirectCast(ctrl, IAttributeAccessor).SetAttribute("class", "button")
         ctrl.CommandName = "ItemCommand"
         AddHandler ctrl.DataBinding, AddressOf __DataBinding__control11
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     Public Sub __DataBinding__control11(sender As Object, e As EventArgs)
@@ -551,7 +483,6 @@ Partial Public Class default_aspx
 
     <DebuggerNonUserCode>
     Private Function __BuildControl__control9() As LinkButton
-        Dim result As LinkButton
         Dim ctrl As New LinkButton()
         ctrl.TemplateControl = Me
         ctrl.ApplyStyleSheetSkin(Me)
@@ -563,8 +494,7 @@ Partial Public Class default_aspx
         parser.AddParsedSubObject(errorField)
         serviceButton = __BuildControl__control11()
         parser.AddParsedSubObject(serviceButton)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
@@ -587,13 +517,11 @@ Partial Public Class default_aspx
 
     <DebuggerNonUserCode>
     Private Function __BuildControl__control13() As Localize
-        Dim result As Localize
         Dim ctrl As New Localize()
         ctrl.TemplateControl = Me
         ctrl.ID = "Localize8"
         ctrl.Text = Convert.ToString(GetLocalResourceObject("NoServicesMonitored.Text"), CultureInfo.CurrentCulture)
-        result = ctrl
-        Return result
+        Return ctrl
     End Function
 
     <DebuggerNonUserCode>
