@@ -255,7 +255,7 @@ namespace Microsoft.HomeServer.HomeServerConsoleTab.AutoExit
 			try
 			{
 				Thread.Sleep(1000);
-				Utility.WriteToLog(LogType.Message, module, "OnConnect", string.Format("Connected"));
+				Utility.WriteToLog(LogType.Message, module, "OnConnect", "Connected");
 				if (m_messageType == MessageType.Action)
 				{
 					Utility.WriteToLog(LogType.Message, module, "OnConnect", "MessageType.Action");
@@ -292,7 +292,7 @@ namespace Microsoft.HomeServer.HomeServerConsoleTab.AutoExit
 
 		private void tcpSender_OnDisconnect(Socket socket)
 		{
-			Utility.WriteToLog(LogType.Message, module, "OnDisconnect", string.Format("Disconnected"));
+			Utility.WriteToLog(LogType.Message, module, "OnDisconnect", "Disconnected");
 		}
 
 		private void tcpSender_OnError(string errorMessage, Socket socket, int errorCode)

@@ -361,8 +361,8 @@ Public Class _Default
         lblTotalSize.Text = Microsoft.HomeServer.MiscUtils.LegibleSize(Microsoft.HomeServer.Controls.QSM.QSMMgr.GetStorageSize(), 2, 6)
         lblTotalFree.Text = Microsoft.HomeServer.MiscUtils.LegibleSize(Microsoft.HomeServer.Controls.QSM.QSMMgr.GetStorageFreeSpace(), 2, 6)
         lblTotalUsed.Text = Microsoft.HomeServer.MiscUtils.LegibleSize(Microsoft.HomeServer.Controls.QSM.QSMMgr.GetStorageUsedSpace(), 2, 6)
-        Dim usedPercent As Double = Math.Round((CType(Microsoft.HomeServer.Controls.QSM.QSMMgr.GetStorageUsedSpace(), Double) / CType(Microsoft.HomeServer.Controls.QSM.QSMMgr.GetStorageSize(), Double)) * 100, 0)
-        Dim freePercent As Double = Math.Round((CType(Microsoft.HomeServer.Controls.QSM.QSMMgr.GetStorageFreeSpace(), Double) / CType(Microsoft.HomeServer.Controls.QSM.QSMMgr.GetStorageSize(), Double)) * 100, 0)
+        Dim usedPercent As Double = Math.Round((Microsoft.HomeServer.Controls.QSM.QSMMgr.GetStorageUsedSpace() / Microsoft.HomeServer.Controls.QSM.QSMMgr.GetStorageSize()) * 100, 0)
+        Dim freePercent As Double = Math.Round((Microsoft.HomeServer.Controls.QSM.QSMMgr.GetStorageFreeSpace() / Microsoft.HomeServer.Controls.QSM.QSMMgr.GetStorageSize()) * 100, 0)
         lblPercentUsed.Text = " - (" & usedPercent & "%)"
         lblPercentFree.Text = " - (" & freePercent & "%)"
         lblGlobalStatus.Text = lblGlobalStatus.Text & QSMMgr.GetGlobalStatus()

@@ -43,7 +43,6 @@ Inherits Global.Shares
                     FolderImage = ".\images\folders\black folder.png"
                 End If
         End Select
-        FolderImage = FolderImage
         Return FolderImage
     End Function
 
