@@ -35,7 +35,7 @@ Public Class ConsoleTabRun
     End Sub
 End Class
 
-''' <summary>The console settings tab (jobs 24-28), created as the console creates it.</summary>
+''' <summary>The console settings tab, created as the console creates it.</summary>
 Public Class ConsoleTabTests
     Implements IClassFixture(Of ConsoleTabRun)
 

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Xunit
 
-''' <summary>The site's frame: Settings (job 2) and the master page (job 3).</summary>
+''' <summary>The site's frame: Settings and the master page.</summary>
 Public Class FrameTests
     Implements IClassFixture(Of Site)
 
@@ -79,7 +79,7 @@ Public Class P80GroupSite
     End Sub
 End Class
 
-''' <summary>Access (job 23).</summary>
+''' <summary>Access to the site for the P80 group.</summary>
 Public Class AccessTests
     Implements IClassFixture(Of P80GroupSite)
 
