@@ -239,8 +239,8 @@ Public Class _Default
         lblP80Version.Text = ConfigurationManager.AppSettings("Version")
         'This part is trying to retrieve the memory available on the home server
         Try
-            Using CPUPerf As New PerformanceCounter("Memory", "Available MBytes")
-                lblMemory.Text = CPUPerf.NextValue() & " MB"
+            Using memoryCounter As New PerformanceCounter("Memory", "Available MBytes")
+                lblMemory.Text = memoryCounter.NextValue() & " MB"
             End Using
         Catch ex As Exception
             lblMemory.Text = "N/A"
