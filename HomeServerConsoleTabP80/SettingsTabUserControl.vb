@@ -157,13 +157,13 @@ Public Class SettingsTabUserControl
         appConfigDoc.Load(GetPFDir() & "\P80\web.config")
 
         ' This is Nothing when no add element has key Version, and the loop below then throws.
-        Dim NodeList As XmlNode = appConfigDoc.SelectSingleNode("//configuration/appSettings/add[@key ='Version']")
+        Dim versionNode As XmlNode = appConfigDoc.SelectSingleNode("//configuration/appSettings/add[@key ='Version']")
 
         ' n follows the position of Attr so the attribute can be read by index. For example, in
         ' add key="Version" value="x", n is 1 when the value attribute is reached.
-        For Each Attr As Object In NodeList.Attributes
-            If NodeList.Attributes.Item(n).Name = "value" Then
-                sVersion = NodeList.Attributes.Item(n).Value()
+        For Each Attr As Object In versionNode.Attributes
+            If versionNode.Attributes.Item(n).Name = "value" Then
+                sVersion = versionNode.Attributes.Item(n).Value()
             End If
             n = n + 1
         Next Attr

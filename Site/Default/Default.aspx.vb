@@ -503,8 +503,8 @@ Public Class _Default
 
     Protected Sub lvServices_ItemCommand(sender As Object, e As System.Web.UI.WebControls.ListViewCommandEventArgs) Handles lvServices.ItemCommand
         'Set vairables for parameters
-        Dim ServiceError As Web.UI.WebControls.HiddenField = e.Item.FindControl("hdnServiceError")
-        DoService(ServiceError.Value)
+        Dim serviceField As Web.UI.WebControls.HiddenField = e.Item.FindControl("hdnServiceError")
+        DoService(serviceField.Value)
     End Sub
 
     'This sub starts or starts the services when clicking on an image on the services table in the summary page.
@@ -792,16 +792,13 @@ Public Class _Default
         Dim sCommand As String
         Dim sfileContents As String
         Dim sRows() As String
-        Dim newcb() As cCloudberry
         Dim rowFiles() As String
         Dim i As Integer
-        Dim sPlanName As HiddenField
 
 
         pnlCloudberryDetails.Visible = True
         'Sets the command passed from the listview button
         sCommand = e.CommandArgument.ToString()
-        sPlanName = e.Item.FindControl("hdnCBPlanName")
         'Data Management
         'Break out the data file into columns and rows
         'Split each entry in the file into an array
@@ -811,8 +808,6 @@ Public Class _Default
 
                 '   Place line into an array called sRows which is divided when there is a | symbol.  The array split and type differ greatly for the type of document to split
                 sRows = sfileContents.Split("|")
-                'Set the array data based on the number of lines in the file.
-                ReDim newcb(sRows.GetUpperBound(0) - 1)
                 For i = 0 To sRows.GetUpperBound(0) - 1
                     'Place each column into an array. These rows represent one entry in the textfile.
                     rowFiles = sRows(i).Split(",")
