@@ -665,6 +665,39 @@ Public Class GetDisks
         iPercentUsed = PercentUsed
     End Sub
 
+    ''' <summary>
+    ''' Every disk of the server with its sizes and percentages, as the Summary and Drives pages
+    ''' list them.
+    ''' </summary>
+    Public Shared Function FromServer() As GetDisks()
+        Dim disks() = Microsoft.HomeServer.Controls.QSM.QSMMgr.GetDisks()
+
+        Dim pervalue As Double
+        Dim perfreeValue As Double
+
+        Dim mdd() As GetDisks
+
+        Dim p As Integer = 0
+        ReDim mdd(disks.Length - 1)
+
+        Dim mdp As GetDisks
+
+        For Each md As Microsoft.HomeServer.Controls.QSM.Disk In disks
+            With md
+                'Creates information percentage for display
+                pervalue = Math.Round(.UsedSpace / .Capacity * 100, 0)
+                perfreeValue = Math.Round(.FreeSpace / .Capacity * 100, 0)
+
+                'Populates one entry of the disks list
+                mdp = New GetDisks(CInt(.BusType), Microsoft.HomeServer.MiscUtils.LegibleSize(.Capacity, 2, 6), Microsoft.HomeServer.MiscUtils.LegibleSize(.FreeSpace, 2, 6), .ID, .IsConnected, .IsExternal, .IsHidden, .IsUsedByBackupDatabase, .Location, .MountPath, .Name, .QsmDisk.ToString(), CInt(.Role), CInt(.Status), .StatusText, .SystemId, Microsoft.HomeServer.MiscUtils.LegibleSize(.UsedSpace, 2, 6), CInt(perfreeValue), CInt(pervalue))
+            End With
+            mdd(p) = mdp
+            p = p + 1
+        Next
+
+        Return mdd
+    End Function
+
 #Region "Properties"
 
     Public Property BusType() As String

@@ -381,32 +381,7 @@ Public Class _Default
     End Sub
 
     Private Sub GetDisks()
-        Dim disks() = Microsoft.HomeServer.Controls.QSM.QSMMgr.GetDisks()
-
-        Dim pervalue As Double
-        Dim perfreeValue As Double
-
-        Dim mdd() As GetDisks
-
-        Dim p As Integer = 0
-        ReDim mdd(disks.Length - 1)
-
-        Dim mdp As GetDisks
-
-        For Each md As Microsoft.HomeServer.Controls.QSM.Disk In disks
-            With md
-                'Creates information percentage for display
-                pervalue = Math.Round(.UsedSpace / .Capacity * 100, 0)
-                perfreeValue = Math.Round(.FreeSpace / .Capacity * 100, 0)
-
-                'Populates information for the disk repeater located in the config tab
-                mdp = New GetDisks(CInt(.BusType), MiscUtils.LegibleSize(.Capacity, 2, 6), MiscUtils.LegibleSize(.FreeSpace, 2, 6), .ID, .IsConnected, .IsExternal, .IsHidden, .IsUsedByBackupDatabase, .Location, .MountPath, .Name, .QsmDisk.ToString(), CInt(.Role), CInt(.Status), .StatusText, .SystemId, MiscUtils.LegibleSize(.UsedSpace, 2, 6), CInt(perfreeValue), CInt(pervalue))
-            End With
-            mdd(p) = mdp
-            p = p + 1
-        Next
-
-        lvGetDisks.DataSource = mdd
+        lvGetDisks.DataSource = Health_Notifications.GetDisks.FromServer()
         lvGetDisks.DataBind()
     End Sub
 
